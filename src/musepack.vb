@@ -1,0 +1,103 @@
+Imports FFCoder.modMain
+Imports FFCoder.modMediaInfo
+Imports FFCoder.modClasses
+Imports System
+Imports System.collections.Generic
+Imports System.Diagnostics
+Imports System.Text
+Imports System.Text.RegularExpressions
+Imports System.IO
+
+Module modMusePack
+    ''' <summary>
+    ''' Wraps mpcenc, which reports progress on stderr.
+    ''' </summary>
+    Class MusePack : Inherits Encoder
+
+        Public version As String = ""
+        Private lineValue As String
+
+        '*********** Contructor
+        Public Sub New()
+            MyBase.New("mpc", "mpcenc.exe")
+            Me.Initialize()
+        End Sub
+        Public Sub New(ByVal EncExePath As String) 'maybe we already know where the exe is located?
+            MyBase.New("mpc", "mpcenc.exe", EncExePath)
+            Me.Initialize()
+        End Sub
+        Public Sub Initialize()
+            Me.m_FullName = "MusePack"
+            Me.m_IsCritical = False
+            Me.m_Description = "Encoding MPC audio"
+            Me.m_DownloadLink = ""
+
+            'Regular Expressions to get the Encoding Progress:
+            Me.exp_progress_percent = New Regex("")
+            ' Captures only the whole seconds after "time=", so "time= 12.34" gives " 12".
+            Me.exp_position = New Regex("time=([ 0-9]+)[.]?[0-9]*")
+            Me.exp_frames = New Regex("")
+            Me.exp_fps = New Regex("")
+            Me.exp_bitrate = New Regex("")
+            Me.exp_bitrate_audio = New Regex("")
+            Me.exp_bitrate_video = New Regex("")
+            Me.exp_file_size = New Regex("")
+            Me.exp_file_size_estimated = New Regex("")
+            Me.exp_eta = New Regex("")
+
+            'File Formats, Codecs, Hardware Acceleration
+            Me.m_AudioFileFormats.Add("mpc")
+            Me.m_AudioCodecs.Add("mpc")
+            Me.m_VideoCodecs.Add("disable")
+        End Sub
+        Public Overrides Sub Execute(ByVal Commandline As String, _
+                                     ByVal CMDScriptMode As Boolean, _
+                                     Optional ByRef OnExitHandler As EventHandler = Nothing, _
+                                     Optional ByRef StdOutLineHandler As DataReceivedEventHandler = Nothing, _
+                                     Optional ByRef StdErrLineHandler As DataReceivedEventHandler = Nothing)
+            ' Caller handlers are used only when a stdout handler is given; otherwise this class
+            ' handles both streams and a caller's stderr handler is ignored.
+            If Not StdOutLineHandler Is Nothing Then
+                MyBase.Execute(Commandline, CMDScriptMode, OnExitHandler, StdOutLineHandler, StdErrLineHandler)
+            Else
+                MyBase.Execute(Commandline, CMDScriptMode, OnExitHandler, AddressOf Me.OutputDataReceived, AddressOf Me.ErrorDataReceived)
+            End If
+        End Sub
+        Public Sub ErrorDataReceived(ByVal sender As Object, ByVal e As DataReceivedEventArgs)
+            If Not String.IsNullOrEmpty(e.Data) Then
+                ' Progress lines replace the status line without being logged. "done...", "CPU
+                ' time" and "SBR not implemented" lines are dropped entirely.
+                If e.Data.Contains("time=") Or e.Data.Contains("kbps") Then
+                    Me.m_stderrLine = e.Data
+                    Me.m_StatusLine = e.Data
+                Else
+                    If e.Data.Contains("done...") Then
+                    ElseIf e.Data.Contains("CPU time") Then
+                    ElseIf e.Data.Contains("SBR not implemented") Then
+                    Else
+                        Me.m_stderrLine = e.Data
+                        Me.m_Log += vbCrLf & e.Data
+                    End If
+                End If
+            End If
+        End Sub
+        Public Sub OutputDataReceived(ByVal sender As Object, ByVal e As DataReceivedEventArgs)
+            If Not String.IsNullOrEmpty(e.Data) Then
+                Me.m_stdoutLine = e.Data
+                Me.m_Log += vbCrLf & e.Data
+            End If
+        End Sub
+        ''' <summary>
+        ''' Writes a batch file that reruns the current command with the stored exe path,
+        ''' overwriting any existing file. PAUSE keeps the console open.
+        ''' </summary>
+        Public Sub SaveBatchScript(ByVal [file] As String)
+            Dim cmd As String = ""
+            cmd += "@ECHO OFF" & vbCrLf
+            cmd += """" & Me.ExePath & """ " & Me.CommandString & vbCrLf
+            cmd += "PAUSE"
+            My.Computer.FileSystem.WriteAllText([file], cmd, False, System.Text.Encoding.ASCII)
+        End Sub
+        
+    End Class
+End Module
