@@ -101,13 +101,13 @@ Public Class frmDuration
             j.TotalDuration = j.SourceFile.General.DurationMillis / 1000
             ' Clears the job's earlier tasks so only the two clip steps below are run.
             j.TaskList.Clear()
-            j.CreateProjectFolder(OutputFolder)
+            j.CreateProjectFolder()
 
             StartPos = getMillisFromString(txtStartPos.Text)
             ' Despite its name, this holds the end point in milliseconds; the clip length is
             ' worked out below as end minus start.
             Duration = getMillisFromString(txtEndPos.Text)
-            src = j.SourceFile.n
+            src = j.SourceFile.q
             dst = IO.Path.Combine(j.ProjectFolder, "temp.avi")
 
             'Trim with mencoder

@@ -19,7 +19,7 @@ Partial Public Class frmMain
     ''' including .avs with filters, is decoded by ffmpeg. And does not short-circuit, so
     ''' intFilterCount is called for every input.
     ''' </summary>
-    Public Sub NeroAAC_AddTasks(ByRef j As modClasses.Job, ByVal TargetFile As modMediaInfo.MediaFile)
+    Public Sub NeroAAC_AddTasks(ByRef j As Job, ByVal TargetFile As modMediaInfo.MediaFile)
 
         'input is avs script OR input file is not supported by neroaacenc => run pipe that decodes via wavi or ffmpeg to STDOUT, else direct usage of input file
         Dim strInputDecoder As String = ""
@@ -64,7 +64,7 @@ Partial Public Class frmMain
     ''' Saves one audio stream of SourceFile, chosen by streamIndex, with a fixed quality instead of
     ''' the form's NeroAAC options.
     ''' </summary>
-    Public Sub NeroAAC_DumpAudio(ByVal j As modClasses.Job, ByVal targetFile As String, ByVal streamIndex As Integer)
+    Public Sub NeroAAC_DumpAudio(ByVal j As Job, ByVal targetFile As String, ByVal streamIndex As Integer)
 
         'Init vars
         Dim strCmdLine As String = ""
@@ -91,7 +91,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Public Sub OggEnc_AddTasks(ByRef j As modClasses.Job, ByVal TargetFile As modMediaInfo.MediaFile)
+    Public Sub OggEnc_AddTasks(ByRef j As Job, ByVal TargetFile As modMediaInfo.MediaFile)
 
         'input is avs script OR input file is not supported by oggenc => run pipe that decodes via wavi or ffmpeg to STDOUT, else direct usage of input file
         Dim strInputDecoder As String = ""
@@ -131,7 +131,7 @@ Partial Public Class frmMain
         j.TaskList.Add(New modClasses.Task(strInputDecoderUsed, strCmdLine, True, "[Audio] "))
     End Sub
 
-    Public Sub OggEnc_DumpAudio(ByVal j As modClasses.Job, ByVal targetFile As String, ByVal streamIndex As Integer)
+    Public Sub OggEnc_DumpAudio(ByVal j As Job, ByVal targetFile As String, ByVal streamIndex As Integer)
 
         'Init vars
         Dim strCmdLine As String = ""
@@ -159,7 +159,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Public Sub WavPack_AddTasks(ByRef j As modClasses.Job, ByVal TargetFile As modMediaInfo.MediaFile)
+    Public Sub WavPack_AddTasks(ByRef j As Job, ByVal TargetFile As modMediaInfo.MediaFile)
 
         'input is avs script OR input file is not supported by wavpack => run pipe that decodes via wavi or ffmpeg to STDOUT, else direct usage of input file
         Dim strInputDecoder As String = ""
@@ -201,7 +201,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Returns the command line instead of adding a task, so the caller must add the task itself.
     ''' </summary>
-    Public Function FLACOptions(ByRef j As modClasses.Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
+    Public Function FLACOptions(ByRef j As Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
 
         Dim strCmdLine As String = ""
 
@@ -240,7 +240,7 @@ Partial Public Class frmMain
     ''' The returned line already begins with the decoder pipe, and unlike the task subs it has no
     ''' 2&gt;nul.
     ''' </summary>
-    Public Function MusePackOptions(ByRef j As modClasses.Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
+    Public Function MusePackOptions(ByRef j As Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
 
         'input is avs script OR input file is not supported by mpcenc => run pipe that decodes via wavi or ffmpeg to STDOUT, else direct usage of input file
         Dim strInputDecoder As String = ""
@@ -280,7 +280,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' The APE encoder takes source, then target, then its options.
     ''' </summary>
-    Public Function APEOptions(ByRef j As modClasses.Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
+    Public Function APEOptions(ByRef j As Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
 
         Dim strCmdLine As String = ""
 
@@ -306,7 +306,7 @@ Partial Public Class frmMain
 
     End Function
 
-    Public Function TTAOptions(ByRef j As modClasses.Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
+    Public Function TTAOptions(ByRef j As Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
 
         Dim strCmdLine As String = ""
 
@@ -337,7 +337,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Returns the piped line for the caller to schedule.
     ''' </summary>
-    Public Function SpeexOptions(ByRef j As modClasses.Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
+    Public Function SpeexOptions(ByRef j As Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
 
         'input is avs script OR input file is not supported by speexenc => run pipe that decodes via wavi or ffmpeg to STDOUT, else direct usage of input file
         Dim strInputDecoder As String = ""
@@ -373,7 +373,7 @@ Partial Public Class frmMain
 
     End Function
 
-    Public Function OFROptions(ByRef j As modClasses.Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
+    Public Function OFROptions(ByRef j As Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
 
 
 
@@ -417,7 +417,7 @@ Partial Public Class frmMain
     ''' With remuxOriginal the source file and any SRT file are muxed unchanged; otherwise the
     ''' encoded files are combined.
     ''' </summary>
-    Public Sub MKVMergeOpts_Mux(ByRef j As modClasses.Job, ByVal remuxOriginal As Boolean)
+    Public Sub MKVMergeOpts_Mux(ByRef j As Job, ByVal remuxOriginal As Boolean)
 
         'Init vars
         Dim strCmdLine As String = ""
@@ -488,7 +488,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' MP4Box gets only video and audio; subtitles are not passed.
     ''' </summary>
-    Public Sub MP4BoxOpts_Mux(ByRef j As modClasses.Job)
+    Public Sub MP4BoxOpts_Mux(ByRef j As Job)
 
         'default to our own muxer mode, if MP4Box is not available
         If modMain.MP4BoxEnc.IsAvailable = False Then

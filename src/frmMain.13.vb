@@ -24,7 +24,7 @@ Partial Public Class frmMain
             Dim files As New List(Of FileToAdd)
 
             For Each file In dlgAddFiles.FileNames
-                files.Add(New FileToAdd(file))
+                files.Add(New FileToAdd(file, ""))
             Next
 
             frmIndex.AddFiles(files)
@@ -245,7 +245,7 @@ Partial Public Class frmMain
             If My.Computer.FileSystem.DirectoryExists(file) Then 'Is is a directory?
                 GetFileList(files, file, Path.GetDirectoryName(file))
             Else
-                files.Add(New FileToAdd(file))
+                files.Add(New FileToAdd(file, ""))
             End If
         Next
 
@@ -561,7 +561,7 @@ Partial Public Class frmMain
                 ' External audio files are listed after the embedded tracks. One of them is
                 ' checked only when no embedded stream is selected.
                 For Each audiofile As MediaFile In SelectedJob.AudioFiles
-                    menuitem = DirectCast(miAudioTrack.DropDownItems.Add(Path.GetFileName(audiofile.file)), ToolStripMenuItem)
+                    menuitem = DirectCast(miAudioTrack.DropDownItems.Add(Path.GetFileName(audiofile.q)), ToolStripMenuItem)
                     menuitem.Tag = audiofile
                     menuitem.CheckOnClick = True
                     AddHandler menuitem.Click, AddressOf SelectAudioFile

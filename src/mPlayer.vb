@@ -9,7 +9,7 @@ Imports System.Text.RegularExpressions
 Imports System.Threading
 Imports System.IO
 
-Module modMPlayer
+Public Module modMPlayer
     ''' <summary>
     ''' Wraps mplayer in slave mode: commands go in through stdin, and IsPaused and IsIdle are set
     ''' only from the lines parsed in OutputDataReceived.

@@ -2,7 +2,7 @@ Imports System.Runtime.InteropServices
 Imports FFCoder.modClasses
 Imports System.Text.RegularExpressions
 
-Module modAPE
+Public Module modAPE
 
     Public Class APE
         Inherits Encoder

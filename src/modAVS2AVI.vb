@@ -2,7 +2,7 @@ Imports System.Runtime.InteropServices
 Imports FFCoder.modClasses
 Imports System.Text.RegularExpressions
 
-Module modAVS2AVI
+Public Module modAVS2AVI
 
     Public Class AVS2AVI
         Inherits Encoder

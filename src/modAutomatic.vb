@@ -1,7 +1,7 @@
 Imports FFCoder.modClasses
 Imports System.Text.RegularExpressions
 
-Module modAutomatic
+Public Module modAutomatic
 
     Public Class Automatic
         Inherits Encoder

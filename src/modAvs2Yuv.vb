@@ -2,7 +2,7 @@ Imports System.Runtime.InteropServices
 Imports FFCoder.modClasses
 Imports System.Text.RegularExpressions
 
-Module modAvs2Yuv
+Public Module modAvs2Yuv
 
     Public Class Avs2Yuv
         Inherits Encoder

@@ -5,7 +5,7 @@ Imports System.Text
 Imports System.IO
 Imports System.Text.RegularExpressions
 
-Module modFFmpeg
+Public Module modFFmpeg
 
     Private Declare Function GetInputState Lib "user32" () As Integer
 

@@ -5,7 +5,7 @@ Imports System.Text
 Imports System.IO
 Imports System.Text.RegularExpressions
 
-Module modFLAC
+Public Module modFLAC
 
     ''' <summary>
     ''' Wraps flac.exe for FLAC audio encoding. There is no video output, so the only video codec

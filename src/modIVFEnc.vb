@@ -5,7 +5,7 @@ Imports System.Text
 Imports System.IO
 Imports System.Text.RegularExpressions
 
-Module modIVFEnc
+Public Module modIVFEnc
 
     ''' <summary>
     ''' Wraps ivfenc.exe, producing webm output with libvpx video and libvorbis audio.

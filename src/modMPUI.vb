@@ -3,7 +3,7 @@ Imports System.IO
 Imports FFCoder.modMain
 Imports FFCoder.modClasses
 Imports System
-Module modMPUI
+Public Module modMPUI
     ''' <summary>
     ''' Launches the MPUI front end on a file, first making its ini use the video output that fits
     ''' the OS.

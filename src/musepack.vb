@@ -8,7 +8,7 @@ Imports System.Text
 Imports System.Text.RegularExpressions
 Imports System.IO
 
-Module modMusePack
+Public Module modMusePack
     ''' <summary>
     ''' Wraps mpcenc, which reports progress on stderr.
     ''' </summary>

@@ -8,7 +8,7 @@ Imports System.Text
 Imports System.Text.RegularExpressions
 Imports System.IO
 
-Module modNeroAAC
+Public Module modNeroAAC
     ''' <summary>
     ''' Wraps neroAacEnc, which can report progress on either stream.
     ''' </summary>

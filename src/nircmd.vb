@@ -4,7 +4,7 @@ Imports System
 Imports System.collections.Generic
 Imports System.Threading
 
-Module modNirCMD
+Public Module modNirCMD
 	''' <summary>
 	''' Wraps nircmd for power, display, dial-up and process commands; every call passes True, True
 	''' to Execute.

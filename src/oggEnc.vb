@@ -8,7 +8,7 @@ Imports System.Text
 Imports System.Text.RegularExpressions
 Imports System.IO
 
-Module modOggEnc
+Public Module modOggEnc
     ''' <summary>
     ''' Wraps oggenc2, which reports progress on stderr.
     ''' </summary>
