@@ -578,8 +578,8 @@ Public Module modClasses
 			' In script mode the .cmd file holds CommandString as it is, so the text must name the
 			' executable itself. ExePath is not added.
 			If ScriptMode = True Then
-				Proc.StartInfo.Arguments = ""
-				Proc.StartInfo.FileName = SaveScript(CommandlineString_OR_ScriptFile)
+				Proc.StartInfo.Arguments = "/c """ & SaveScript(CommandlineString_OR_ScriptFile) & """"
+				Proc.StartInfo.FileName = "cmd"
 			Else
 				Proc.StartInfo.Arguments = CommandlineString_OR_ScriptFile
 				Proc.StartInfo.FileName = Me.ExePath

@@ -1,0 +1,168 @@
+Imports System.IO
+
+Public Class frmProgress
+
+    Private EncodingWorker As Worker
+    Private JobIndex, TaskIndex As Integer
+    Private StopRequested, Paused As Boolean
+
+    Sub Initialize_ApplicationStart()
+        System.Threading.Thread.CurrentThread.CurrentCulture = CULTURE_EN_US
+        cmdPause.Image = My.Resources.imgPause
+        cmdStop.Image = My.Resources.imgStop
+    End Sub
+
+    Private Sub frmProgress_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Me.Visible AndAlso Not BatchEncodingIsInProgress Then StartBatch()
+    End Sub
+
+    Private Sub StartBatch()
+        BatchEncodingIsInProgress = True
+        StopRequested = False
+        Paused = False
+        cmdPause.Image = My.Resources.imgPause
+        pbJob.Value = 0
+        pbTotal.Value = 0
+        lblStatus.Text = ""
+        If EncodingWorker Is Nothing Then EncodingWorker = New Worker(AddressOf ProgressTimer_Tick)
+        PerfTimer.Reset()
+        PerfTimer.Start()
+        JobIndex = -1
+        NextJob()
+    End Sub
+
+    Private Sub NextJob()
+        JobIndex += 1
+        If StopRequested OrElse JobIndex >= JobList.Count Then
+            FinishBatch()
+            Exit Sub
+        End If
+        Dim j As Job = JobList(JobIndex)
+        lblJob.Text = "Job " & (JobIndex + 1).ToString & "/" & JobList.Count.ToString & ": " & j.ToString
+        j.EncodingProgress = 0
+        frmMain.PrepareJob(j)
+        If j.DoNotTranscode OrElse j.TaskList.Count = 0 Then
+            j.JobStatus = "error"
+            NextJob()
+            Exit Sub
+        End If
+        j.JobStatus = "encoding"
+        TaskIndex = 0
+        RunTask()
+    End Sub
+
+    Private Sub RunTask()
+        Dim t As Task = JobList(JobIndex).TaskList(TaskIndex)
+        lblTask.Text = t.Description & t.EncoderName
+        EncodingWorker.AssignedJob = JobList(JobIndex)
+        EncodingWorker.ActiveTask = t
+        Dim OnExit As EventHandler = AddressOf Encoder_Exited
+        EncodingWorker.ExecuteActiveTask(OnExit)
+        ' Execute starts nothing when the executable is missing, so no exit event will come.
+        If Not EncodingWorker.ActiveEncoderInstance.IsAvailable Then
+            TaskFinished(-1)
+        ElseIf Paused Then
+            EncodingWorker.ActiveEncoderInstance.SuspendProcessTree()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Raised on a pool thread. WaitForExit lets the redirected output reach the log before the
+    ''' window thread takes the result.
+    ''' </summary>
+    Private Sub Encoder_Exited(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim p As Process = CType(sender, Process)
+        p.WaitForExit()
+        Me.BeginInvoke(New Action(Of Integer)(AddressOf TaskFinished), p.ExitCode)
+    End Sub
+
+    Private Sub TaskFinished(ByVal ExitCode As Integer)
+        EncodingWorker.ProgressTimer.Stop()
+        Dim j As Job = EncodingWorker.AssignedJob
+        Dim t As Task = EncodingWorker.ActiveTask
+        t.Done = True
+        t.Successful = (ExitCode = 0 AndAlso Not StopRequested)
+        t.EncoderLog = EncodingWorker.ActiveEncoderInstance.Log
+        j.JobLog &= PadHeader(t.Description & t.EncoderName & " (exit code " & ExitCode.ToString & ")") & vbCrLf & t.EncoderLog & vbCrLf & vbCrLf
+        My.Computer.FileSystem.WriteAllText(Path.Combine(j.ProjectFolder, "script-" & TaskIndex.ToString & "-log.txt"), t.EncoderLog, False)
+
+        If Not t.Successful Then
+            j.Done = False
+            If StopRequested Then j.JobStatus = "stopped" Else j.JobStatus = "error"
+            NextJob()
+        ElseIf TaskIndex < j.TaskList.Count - 1 Then
+            TaskIndex += 1
+            RunTask()
+        Else
+            j.Done = True
+            j.JobStatus = "done"
+            j.EncodingProgress = 100
+            NextJob()
+        End If
+    End Sub
+
+    Private Sub FinishBatch()
+        PerfTimer.Stop()
+        BatchEncodingIsInProgress = False
+        Dim BatchLog As String = ""
+        For Each j As Job In JobList
+            BatchLog &= PadHeader(j.ToString & " [" & j.JobStatus & "]") & vbCrLf & j.JobLog & vbCrLf
+        Next
+        BatchLog &= "Total time: " & PerfTimer.Elapsed.ToString
+        Me.Hide()
+        frmMain.Show()
+        frmLog.ShowLog(BatchLog)
+    End Sub
+
+    ''' <summary>
+    ''' The position is in seconds, or h:mm:ss where ffmpeg prints its time that way.
+    ''' </summary>
+    Public Shared Function PositionSeconds(ByVal Position As String) As Double
+        Dim ts As TimeSpan
+        If Position.Contains(":") AndAlso TimeSpan.TryParse(Position.Trim, ts) Then Return ts.TotalSeconds
+        Return Val(Position)
+    End Function
+
+    Private Sub ProgressTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim w As Worker = CType(CType(sender, Timer).Tag, Worker)
+        Dim enc As IEncoder = w.ActiveEncoderInstance
+        Dim j As Job = w.AssignedJob
+        Dim Position As Double = PositionSeconds(enc.Status_Position)
+        Dim Percent As Double = Val(enc.Status_ProgressPercent)
+        If enc.Status_ProgressPercent = "" AndAlso j.TotalDuration > 0 Then Percent = Position * 100 / j.TotalDuration
+        Percent = Math.Max(0, Math.Min(100, Percent))
+
+        j.EncodingProgress = CInt((TaskIndex * 100 + Percent) / j.TaskList.Count)
+        pbJob.Value = j.EncodingProgress
+        pbTotal.Value = CInt((JobIndex * 100 + j.EncodingProgress) / JobList.Count)
+        Me.Text = pbTotal.Value.ToString & "% - Encoding"
+        lblStatus.Text = "Progress: " & CInt(Percent).ToString & "%   Position: " & CInt(Position).ToString & " / " & j.TotalDuration.ToString & " s   Frame rate: " & enc.Status_Framerate & " fps" & vbCrLf & _
+            "Size: " & enc.Status_FileSize & "   Bitrate: " & enc.Status_Bitrate & "   ETA: " & enc.Status_ETA & "   Elapsed: " & PerfTimer.Elapsed.ToString("hh\:mm\:ss")
+    End Sub
+
+    Private Sub cmdPause_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPause.Click
+        If Paused Then
+            EncodingWorker.ActiveEncoderInstance.ResumeProcessTree()
+            PerfTimer.Start()
+            cmdPause.Image = My.Resources.imgPause
+        Else
+            EncodingWorker.ActiveEncoderInstance.SuspendProcessTree()
+            PerfTimer.Stop()
+            cmdPause.Image = My.Resources.imgResume
+        End If
+        Paused = Not Paused
+    End Sub
+
+    Private Sub cmdStop_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdStop.Click
+        StopRequested = True
+        EncodingWorker.ActiveEncoderInstance.KillProcessTree()
+    End Sub
+
+    Private Sub frmProgress_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing AndAlso BatchEncodingIsInProgress Then
+            e.Cancel = True
+            cmdStop.PerformClick()
+        End If
+    End Sub
+
+End Class
