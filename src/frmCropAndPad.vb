@@ -1,5 +1,5 @@
 ''' <summary>
-''' The caller reads the four num values after closing; each ranges 0 to 1000.
+''' Edits the crop margins of the selected file; each ranges 0 to 1000.
 ''' </summary>
 Public Class frmCropAndPad
 
@@ -16,11 +16,21 @@ Public Class frmCropAndPad
         SaveAndClose()
     End Sub
 
-    Private Sub frmVFConfig_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-
+    Private Sub frmVFConfig_Load(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible OrElse frmMain.SelectedJob Is Nothing Then Exit Sub
+        numLeft.Value = frmMain.SelectedJob.Crop.Left
+        numTop.Value = frmMain.SelectedJob.Crop.Top
+        numRight.Value = frmMain.SelectedJob.Crop.Right
+        numBottom.Value = frmMain.SelectedJob.Crop.Bottom
     End Sub
 
     Public Sub SaveAndClose()
+        If frmMain.SelectedJob IsNot Nothing Then
+            frmMain.SelectedJob.Crop.Left = CInt(numLeft.Value)
+            frmMain.SelectedJob.Crop.Top = CInt(numTop.Value)
+            frmMain.SelectedJob.Crop.Right = CInt(numRight.Value)
+            frmMain.SelectedJob.Crop.Bottom = CInt(numBottom.Value)
+        End If
         Me.Close()
     End Sub
 

@@ -13,6 +13,11 @@ Public Class frmDuration
         Thread.CurrentThread.CurrentCulture = CULTURE_EN_US
     End Sub
 
+    Public Sub ShowTrimDialog(ByVal job As Job)
+        j = job
+        Me.ShowDialog()
+    End Sub
+
     Public Sub ClearRestoreList()
         If RestoreOnExit IsNot Nothing Then
             RestoreOnExit.Clear()
@@ -143,7 +148,7 @@ Public Class frmDuration
     End Sub
 
     Private Sub frmDuration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        j = frmMain.SelectedJob
+        If j Is Nothing Then j = frmMain.SelectedJob
 
         If j.PartialEncoding Then
             txtStartPos.Text = getStringFromMillis(j.StartPoint, True)

@@ -1,5 +1,91 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmLibavcVideo
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents cmdRestoreDefaults As System.Windows.Forms.Button
+    Friend WithEvents cmdCancel As System.Windows.Forms.Button
+    Friend WithEvents msMain As System.Windows.Forms.MenuStrip
+    Friend WithEvents miFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents miSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents miLoad As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents miQuickLoad As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblTargetSizeEnabled As System.Windows.Forms.Label
+    Friend WithEvents pSlider As System.Windows.Forms.Panel
+    Friend WithEvents lblSlider1 As System.Windows.Forms.Label
+    Friend WithEvents lblSlider2 As System.Windows.Forms.Label
+    Friend WithEvents trbQuality As Dotnetrix.Controls.TrackBar
+    Friend WithEvents pEncodingMode As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblQuantizer As System.Windows.Forms.Label
+    Friend WithEvents lblBitrate As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel8 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents cmbFourCC As System.Windows.Forms.ComboBox
+    Friend WithEvents chkFourCC As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAspect As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbAspect As System.Windows.Forms.ComboBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents tabRC As System.Windows.Forms.TabPage
+    Friend WithEvents FlowLayoutPanel5 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents TableLayoutPanel18 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents optLavc As System.Windows.Forms.RadioButton
+    Friend WithEvents optXVID As System.Windows.Forms.RadioButton
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents tabFrames As System.Windows.Forms.TabPage
+    Friend WithEvents FlowLayoutPanel3 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents pFrames As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents pBFrames1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents tabME As System.Windows.Forms.TabPage
+    Friend WithEvents FlowLayoutPanel4 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents TableLayoutPanel7 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents FlowLayoutPanel2 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents TableLayoutPanel15 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents FlowLayoutPanel6 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents tabQuantization As System.Windows.Forms.TabPage
+    Friend WithEvents FlowLayoutPanel10 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents optH263 As System.Windows.Forms.RadioButton
+    Friend WithEvents optMPEG As System.Windows.Forms.RadioButton
+    Friend WithEvents tabAdvanced As System.Windows.Forms.TabPage
+    Friend WithEvents FlowLayoutPanel11 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel17 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel10 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents dlgPresetSave As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents dlgPresetOpen As System.Windows.Forms.OpenFileDialog
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  

@@ -557,4 +557,402 @@ Partial Public Class frmLibx264
         Return LoadPreset_XMLElement_FFCoder(SubNode)
     End Function
 
+    Public Sub Initialize()
+        Threading.Thread.CurrentThread.CurrentCulture = CULTURE_EN_US
+        cmbProfile.Items.Clear()
+        cmbProfile.Items.Add(New x264Profile("baseline", "Baseline"))
+        cmbProfile.Items.Add(New x264Profile("main", "Main"))
+        cmbProfile.Items.Add(New x264Profile("high", "High"))
+        Profile = "high"
+        cmbVideoMode.SelectedIndex = 1
+        cmbLevel.SelectedIndex = 0
+        cmbBAdaptive.SelectedIndex = 1
+        cmbBFramePredictionMode.SelectedIndex = 1
+        cmbBPyramid.SelectedIndex = 2
+        cmbMEMethod.SelectedIndex = 1
+        cmbWeightP.SelectedIndex = 1
+        cmbTrellis.SelectedIndex = 0
+        cmbAQMode.SelectedIndex = 1
+        cmbFieldOrder.SelectedIndex = 0
+        txtMatrix.Text = "Flat"
+        miQuickLoad.Tag = New PresetMenuItem(folder_presets_codec_libx264, AddressOf miQuickLoadItem_Click)
+        AddHandler miQuickLoad.DropDownOpening, AddressOf PresetMenuItem_DropDownOpening
+    End Sub
+
+    Public Sub EncoderChanged()
+        If SelectedEncoder Is Nothing Then Exit Sub
+        lblTargetSizeEnabled.Visible = (SelectedEncoder.Name = "auto" And frmMain.TargetSizeEnabled)
+        pEncodingMode.Visible = Not lblTargetSizeEnabled.Visible
+        pSlider.Visible = Not lblTargetSizeEnabled.Visible
+    End Sub
+
+    ''' <summary>
+    ''' The x264 settings as name=value pairs joined by ":", for ffmpeg's -x264-params and
+    ''' MEncoder's -x264encopts; the rate, profile and pass options are written by the callers.
+    ''' </summary>
+    Private Function X264Params() As String
+        Dim p As New List(Of String)
+        p.Add("threads=" & frmOptions.GetThreadCount_X264.ToString)
+        If cmbVideoMode.SelectedIndex = 0 Or cmbVideoMode.SelectedIndex = 3 Then
+            p.Add("qcomp=" & numQComp.Value.ToString)
+            If TwoPass Then p.Add("qblur=" & numQScaleBlur.Value.ToString) : p.Add("cplxblur=" & numComplexityBlur.Value.ToString)
+            p.Add("ratetol=" & numBitrateTolerance.Value.ToString)
+            If numVBVBufferSize.Value <> 0 Then
+                p.Add("vbv-bufsize=" & numVBVBufferSize.Value.ToString)
+                If numVBVMaxrate.Value <> 0 Then p.Add("vbv-maxrate=" & numVBVMaxrate.Value.ToString)
+            End If
+            p.Add("vbv-init=" & (Convert.ToDouble(numInitialOccupancy.Value) * 0.01).ToString)
+        End If
+        If chkMBTree.Checked Then
+            If numRCLookahead.Value <> 40 Then p.Add("rc-lookahead=" & numRCLookahead.Value.ToString)
+        Else
+            p.Add("mbtree=0")
+        End If
+        If cmbVideoMode.SelectedIndex <> 2 Then
+            p.Add("qpmin=" & numQMin.Value.ToString) : p.Add("qpmax=" & numQMax.Value.ToString) : p.Add("qpstep=" & numQDelta.Value.ToString)
+        End If
+        p.Add("ipratio=" & numIPRatio.Value.ToString) : p.Add("pbratio=" & numPBRatio.Value.ToString)
+        p.Add("chroma-qp-offset=" & numChromaOffset.Value.ToString)
+        p.Add("deadzone-intra=" & numDeadzoneIntra.Value.ToString) : p.Add("deadzone-inter=" & numDeadzoneInter.Value.ToString)
+        If chkCABAC.Checked Then p.Add("trellis=" & Trellis) Else p.Add("cabac=0")
+        If Not chkChromaME.Checked Then p.Add("chroma-me=0")
+        If Not chkFastPSkip.Checked Then p.Add("fast-pskip=0")
+        If numReferenceFrames.Value > 1 And Not chkMixedReferences.Checked Then p.Add("mixed-refs=0")
+        If Not chkDCTDecimate.Checked Then p.Add("dct-decimate=0")
+        p.Add("min-keyint=" & numKeyIntMin.Value.ToString) : p.Add("keyint=" & numKeyIntMax.Value.ToString)
+        If chkIntraRefresh.Checked Then p.Add("intra-refresh=1")
+        If chkConstrainedIntra.Checked Then p.Add("constrained-intra=1")
+        p.Add("scenecut=" & Scenecut)
+        p.Add("ref=" & numReferenceFrames.Value.ToString)
+        If optInterlaced.Checked Then
+            p.Add(FieldOrder & "=1")
+        ElseIf chkFakeInterlaced.Enabled And chkFakeInterlaced.Checked Then
+            p.Add("fake-interlaced=1")
+        End If
+        If chkDeblock.Checked Then p.Add("deblock=" & numDeblockAlpha.Value.ToString & "," & numDeblockBeta.Value.ToString) Else p.Add("deblock=0")
+        p.Add("me=" & MEMethod) : p.Add("merange=" & numMERange.Value.ToString)
+        If numMVLength.Value > -1 Then p.Add("mvrange=" & numMVLength.Value.ToString)
+        If numMVBuffer.Value > -1 Then p.Add("mvrange-thread=" & numMVBuffer.Value.ToString)
+        p.Add("subme=" & numSubME.Value.ToString)
+        p.Add("bframes=" & BFrames)
+        If chkBFrames.Checked Then
+            p.Add("b-bias=" & numBFrameBias.Value.ToString) : p.Add("direct=" & DirectPred) : p.Add("b-adapt=" & BFrameAdaptive_Index)
+            If numBFrameMax.Value > 1 Then
+                p.Add("b-pyramid=" & BPyramid.ToLower)
+                If Not chkWeightB.Checked Then p.Add("weightb=0")
+            End If
+            If chkOpenGOP.Checked And chkOpenGOP.Enabled Then p.Add("open-gop=1")
+        End If
+        If chkPartitionsAll.Checked Then
+            p.Add("partitions=all")
+        ElseIf chkPartitionsNone.Checked Then
+            p.Add("partitions=none") : p.Add("8x8dct=0")
+        Else
+            Dim parts As New List(Of String)
+            If chk4x4i.Checked Then parts.Add("i4x4")
+            If chk8x8dct.Checked And chk8x8i.Checked Then parts.Add("i8x8")
+            If chk8x8p.Checked And chk4x4p.Checked Then parts.Add("p4x4")
+            If chk8x8p.Checked Then parts.Add("p8x8")
+            If chk8x8b.Checked Then parts.Add("b8x8")
+            p.Add("partitions=" & If(parts.Count = 0, "none", String.Join(",", parts.ToArray)))
+            If Not chk8x8dct.Checked Then p.Add("8x8dct=0")
+        End If
+        p.Add("weightp=" & WeightP)
+        If Level <> "auto" Then p.Add("level=" & Level)
+        p.Add("aq-mode=" & AQMode)
+        If AQMode <> "0" Then p.Add("aq-strength=" & numAQStrength.Value.ToString)
+        p.Add("psy-rd=" & numPsyRD.Value.ToString & "," & numPsyTrellis.Value.ToString)
+        If chkPSNR.Checked Then p.Add("psnr=1")
+        If chkSSIM.Checked Then p.Add("ssim=1")
+        If Zones <> "" Then p.Add("zones=" & Zones)
+        Select Case GetMatrix()
+            Case "flat", "jvt" : p.Add("cqm=" & GetMatrix())
+            Case Else : p.Add("cqmfile=" & GetMatrix().Replace("\", "\\").Replace(":", "\:"))
+        End Select
+        Return String.Join(":", p.ToArray)
+    End Function
+
+    ''' <summary>
+    ''' Options after ffmpeg's "-vcodec libx264": the rate, the profile, the pass and the rest of
+    ''' the settings in -x264-params.
+    ''' </summary>
+    Public Function FFmpegOptions(ByVal PassNumber As Integer) As String
+        Dim s As String = ""
+        If SelectedEncoder.Name = "auto" And frmMain.TargetSizeEnabled Then
+            s &= " -b:v %VBITRATE%"
+        Else
+            Select Case cmbVideoMode.SelectedIndex
+                Case 0, 3 : s &= " -b:v " & numBitrate.Value.ToString & "k"
+                Case 1 : s &= " -crf " & numQuantizer.Value.ToString
+                Case 2 : s &= " -qp " & numQuantizer.Value.ToString
+                Case 4 : s &= " -qp 0"
+            End Select
+        End If
+        If cmbVideoMode.SelectedIndex <> 4 Then s &= " -profile:v " & Profile
+        If TwoPass Then s &= " -pass " & PassNumber.ToString
+        s &= " -x264-params """ & X264Params() & """"
+        Return s
+    End Function
+
+    Public Function MEncOptions(ByVal PassNumber As Integer) As String
+        Dim s As String = ""
+        If SelectedEncoder.Name = "auto" And frmMain.TargetSizeEnabled Then
+            s &= "bitrate=%VBITRATE%"
+        Else
+            Select Case cmbVideoMode.SelectedIndex
+                Case 0, 3 : s &= "bitrate=" & numBitrate.Value.ToString
+                Case 1 : s &= "crf=" & numQuantizer.Value.ToString
+                Case 2 : s &= "qp=" & numQuantizer.Value.ToString
+                Case 4 : s &= "qp=0"
+            End Select
+        End If
+        If cmbVideoMode.SelectedIndex <> 4 Then s &= ":profile=" & Profile
+        If TwoPass Then s &= ":pass=" & PassNumber.ToString
+        Return " -x264encopts " & s & ":" & X264Params()
+    End Function
+
+    Public ReadOnly Property TwoPass() As Boolean
+        Get
+            Return (SelectedEncoder.Name = "auto" And frmMain.TargetSizeEnabled) Or cmbVideoMode.SelectedIndex = 3
+        End Get
+    End Property
+
+    Public Property EncodingMode() As String
+        Get
+            Select Case cmbVideoMode.SelectedIndex
+                Case 0 : Return "bitrate"
+                Case 1 : Return "crf"
+                Case 2 : Return "quantizer"
+                Case 3 : Return "2pass"
+                Case 4 : Return "lossless"
+                Case Else : Return ""
+            End Select
+        End Get
+        Set(ByVal value As String)
+            Select Case value.ToLower
+                Case "bitrate" : cmbVideoMode.SelectedIndex = 0
+                Case "crf" : cmbVideoMode.SelectedIndex = 1
+                Case "quantizer" : cmbVideoMode.SelectedIndex = 2
+                Case "2pass" : cmbVideoMode.SelectedIndex = 3
+                Case "lossless" : cmbVideoMode.SelectedIndex = 4
+            End Select
+        End Set
+    End Property
+
+    Public Property Profile() As String
+        Get
+            Dim p As x264Profile = TryCast(cmbProfile.SelectedItem, x264Profile)
+            If p Is Nothing Then Return "high"
+            Return p.ID
+        End Get
+        Set(ByVal value As String)
+            For Each p As x264Profile In cmbProfile.Items
+                If p.ID = value.Trim.ToLower Then cmbProfile.SelectedItem = p
+            Next
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Locks what the H.264 profile forbids: Baseline has no B-frames, CABAC, weighted P
+    ''' prediction or interlacing; Main and Baseline have no 8x8 transform.
+    ''' </summary>
+    Public Sub ApplyProfile(ByVal Profile As String)
+        Dim baseline As Boolean = (Profile = "baseline")
+        If baseline Then
+            chkBFrames.Checked = False
+            chkCABAC.Checked = False
+            chkWeightP.Checked = False
+            optProgressive.Checked = True
+        End If
+        chkBFrames.Enabled = Not baseline
+        chkCABAC.Enabled = Not baseline
+        chkWeightP.Enabled = Not baseline
+        optInterlaced.Enabled = Not baseline
+        If Profile <> "high" Then chk8x8dct.Checked = False
+        chk8x8dct.Enabled = (Profile = "high") And Not (chkPartitionsAll.Checked Or chkPartitionsNone.Checked)
+    End Sub
+
+    Public Property FourCC() As String
+        Get
+            If cmbFourCC.Text.Trim = "" Or cmbFourCC.Text.Trim.ToLower = "auto" Then Return ""
+            Return cmbFourCC.Text.Trim
+        End Get
+        Set(ByVal value As String)
+            If value.ToLower = "auto" Then value = ""
+            cmbFourCC.Text = value
+        End Set
+    End Property
+
+    Public Property Level() As String
+        Get
+            If cmbLevel.SelectedIndex <= 0 Then Return "auto"
+            Return cmbLevel.Text
+        End Get
+        Set(ByVal value As String)
+            If cmbLevel.Items.Contains(value) Then cmbLevel.SelectedItem = value Else cmbLevel.SelectedIndex = 0
+        End Set
+    End Property
+
+    ''' <summary>"0" switches B-frames off; another count switches them on with that maximum.</summary>
+    Public Property BFrames() As String
+        Get
+            If Not chkBFrames.Checked Then Return "0"
+            Return numBFrameMax.Value.ToString
+        End Get
+        Set(ByVal value As String)
+            If value = "0" Then
+                chkBFrames.Checked = False
+            Else
+                chkBFrames.Checked = True
+                numBFrameMax.Value = value
+            End If
+        End Set
+    End Property
+
+    Public Property BFrameAdaptive() As String
+        Get
+            Select Case cmbBAdaptive.SelectedIndex
+                Case 0 : Return "Disabled"
+                Case 2 : Return "Optimal"
+                Case Else : Return "Fast"
+            End Select
+        End Get
+        Set(ByVal value As String)
+            Select Case value.ToLower
+                Case "disabled", "none", "0" : cmbBAdaptive.SelectedIndex = 0
+                Case "fast", "1" : cmbBAdaptive.SelectedIndex = 1
+                Case "optimal", "2" : cmbBAdaptive.SelectedIndex = 2
+            End Select
+        End Set
+    End Property
+
+    Public ReadOnly Property BFrameAdaptive_Index() As String
+        Get
+            Return Math.Max(cmbBAdaptive.SelectedIndex, 0).ToString
+        End Get
+    End Property
+
+    Public Property BPyramid() As String
+        Get
+            Select Case cmbBPyramid.SelectedIndex
+                Case 0 : Return "None"
+                Case 1 : Return "Strict"
+                Case Else : Return "Normal"
+            End Select
+        End Get
+        Set(ByVal value As String)
+            Select Case value.ToLower
+                Case "none", "0" : cmbBPyramid.SelectedIndex = 0
+                Case "strict", "1" : cmbBPyramid.SelectedIndex = 1
+                Case "normal", "2" : cmbBPyramid.SelectedIndex = 2
+            End Select
+        End Set
+    End Property
+
+    Public Property DirectPred() As String
+        Get
+            If cmbBFramePredictionMode.SelectedIndex < 0 Then Return "spatial"
+            Return cmbBFramePredictionMode.Text.ToLower
+        End Get
+        Set(ByVal value As String)
+            For i As Integer = 0 To cmbBFramePredictionMode.Items.Count - 1
+                If cmbBFramePredictionMode.Items(i).ToString.ToLower = value.ToLower Then cmbBFramePredictionMode.SelectedIndex = i
+            Next
+        End Set
+    End Property
+
+    Private ReadOnly MEMethods() As String = {"dia", "hex", "umh", "esa", "tesa"}
+    Public Property MEMethod() As String
+        Get
+            If cmbMEMethod.SelectedIndex < 0 Then Return "hex"
+            Return MEMethods(cmbMEMethod.SelectedIndex)
+        End Get
+        Set(ByVal value As String)
+            cmbMEMethod.SelectedIndex = Math.Max(Array.IndexOf(MEMethods, value.ToLower), 0)
+        End Set
+    End Property
+
+    ''' <summary>"0" switches adaptive keyframes off; another value is the threshold.</summary>
+    Public Property Scenecut() As String
+        Get
+            If Not chkKeyFrameAdaptive.Checked Then Return "0"
+            Return numKeyFrameThreshold.Value.ToString
+        End Get
+        Set(ByVal value As String)
+            If value = "0" Then
+                chkKeyFrameAdaptive.Checked = False
+            Else
+                chkKeyFrameAdaptive.Checked = True
+                numKeyFrameThreshold.Value = value
+            End If
+        End Set
+    End Property
+
+    Public Property AQMode() As String
+        Get
+            Return Math.Max(cmbAQMode.SelectedIndex, 0).ToString
+        End Get
+        Set(ByVal value As String)
+            cmbAQMode.SelectedIndex = value
+        End Set
+    End Property
+
+    ''' <summary>"0" is off; 1 and 2 are the entries of cmbTrellis.</summary>
+    Public Property Trellis() As String
+        Get
+            If Not chkTrellis.Checked Then Return "0"
+            Return (Math.Max(cmbTrellis.SelectedIndex, 0) + 1).ToString
+        End Get
+        Set(ByVal value As String)
+            If value = "0" Then
+                chkTrellis.Checked = False
+            Else
+                chkTrellis.Checked = True
+                cmbTrellis.SelectedIndex = CInt(value) - 1
+            End If
+        End Set
+    End Property
+
+    ''' <summary>"0" is off; 1 and 2 are the entries of cmbWeightP.</summary>
+    Public Property WeightP() As String
+        Get
+            If Not chkWeightP.Checked Then Return "0"
+            Return (Math.Max(cmbWeightP.SelectedIndex, 0) + 1).ToString
+        End Get
+        Set(ByVal value As String)
+            If value = "0" Then
+                chkWeightP.Checked = False
+            Else
+                chkWeightP.Checked = True
+                cmbWeightP.SelectedIndex = CInt(value) - 1
+            End If
+        End Set
+    End Property
+
+    Public Property OpenGOP() As String
+        Get
+            Return chkOpenGOP.Checked.ToString
+        End Get
+        Set(ByVal value As String)
+            chkOpenGOP.Checked = Boolean.Parse(value)
+        End Set
+    End Property
+
+    Public Property FieldOrder() As String
+        Get
+            If cmbFieldOrder.SelectedIndex = 1 Then Return "bff"
+            Return "tff"
+        End Get
+        Set(ByVal value As String)
+            If value = "bff" Then cmbFieldOrder.SelectedIndex = 1 Else cmbFieldOrder.SelectedIndex = 0
+        End Set
+    End Property
+
+    ''' <summary>The zone list without a leading or trailing "/".</summary>
+    Public ReadOnly Property Zones() As String
+        Get
+            Return txtZones.Text.Trim.Trim("/"c).Trim
+        End Get
+    End Property
+
 End Class

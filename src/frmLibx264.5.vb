@@ -326,7 +326,7 @@ Partial Public Class frmLibx264
         End If
     End Sub
 
-    Private Sub miImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miImport.Click
 
         If dlgPresetImport.ShowDialog = Windows.Forms.DialogResult.OK Then
             MsgLog = ""
@@ -448,7 +448,7 @@ Partial Public Class frmLibx264
         grpCC.Enabled = False
     End Sub
 
-    Private Sub chkCABAC_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkCABAC_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCABAC.CheckedChanged
 
         ' Trellis needs CABAC. Trellis_Changed reads chkTrellis.Enabled, so it must run after this
         ' step.
@@ -476,11 +476,11 @@ Partial Public Class frmLibx264
         KeyFrameAdaptive_Changed()
     End Sub
 
-    Private Sub chkUseBFrames_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkUseBFrames_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkBFrames.CheckedChanged
         BFrames_Changed()
     End Sub
 
-    Private Sub numBFrameMax_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub numBFrameMax_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numBFrameMax.ValueChanged
         BFrameMax_Changed()
     End Sub
 
@@ -557,18 +557,18 @@ Partial Public Class frmLibx264
 
     End Sub
 
-    Private Sub chkTrellis_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkTrellis_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkTrellis.CheckedChanged
         Trellis_Changed()
     End Sub
 
-    Private Sub chkPartitionsAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkPartitionsAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPartitionsAll.CheckedChanged
         ' The two checkboxes are mutually exclusive. Clearing the other one raises its handler,
         ' which calls EnablePartitions again.
         If chkPartitionsAll.Checked Then chkPartitionsNone.Checked = False
         EnablePartitions()
     End Sub
 
-    Private Sub chkPartitionsNone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkPartitionsNone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPartitionsNone.CheckedChanged
         If chkPartitionsNone.Checked Then chkPartitionsAll.Checked = False
         EnablePartitions()
     End Sub
@@ -594,11 +594,11 @@ Partial Public Class frmLibx264
         End If
     End Sub
 
-    Private Sub cmbProfile_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbProfile_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbProfile.SelectedIndexChanged
         ApplyProfile(Profile)
     End Sub
 
-    Private Sub chkMBTree_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkMBTree_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMBTree.CheckedChanged
         numRCLookahead.Enabled = chkMBTree.Checked
     End Sub
 
@@ -607,11 +607,11 @@ Partial Public Class frmLibx264
         cmsMatrix.Show(CType(sender, Control), e.Location)
     End Sub
 
-    Private Sub miMatrixFlat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miMatrixFlat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miMatrixFlat.Click
         SetMatrix("flat")
     End Sub
 
-    Private Sub miMatrixJVT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miMatrixJVT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miMatrixJVT.Click
         SetMatrix("jvt")
     End Sub
 

@@ -19,7 +19,7 @@ Partial Public Class frmLibx264
     End Class
 
 #Region "x264 Matrix"
-    Private Sub miMatrixCustom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miMatrixCustom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miMatrixCustom.Click
 
         'show the dialog and if the user selected a matrix, set it
         If dlgLoadMatrix.ShowDialog() = Windows.Forms.DialogResult.OK Then SetMatrix(dlgLoadMatrix.FileName)
@@ -72,7 +72,7 @@ Partial Public Class frmLibx264
 #Region "Presets"
 #Region "Tunings"
 #Region "Default"
-    Private Sub miDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miDefault.Click
         TuneDefault()
     End Sub
 #End Region
@@ -81,7 +81,7 @@ Partial Public Class frmLibx264
     ''' Tuning handlers do not reset the other controls first, so a tuning is layered on whatever
     ''' preset is already set. Apply the speed preset before the tuning.
     ''' </summary>
-    Private Sub miFilm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miFilm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miFilm.Click
         chkDeblock.Checked = True
         ' NumericUpDown throws if a value falls outside its Minimum/Maximum, so each value set in
         ' these handlers must lie within the range set on that control.
@@ -92,7 +92,7 @@ Partial Public Class frmLibx264
     End Sub
 #End Region
 #Region "Animation"
-    Private Sub miAnimation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miAnimation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miAnimation.Click
         chkDeblock.Checked = True
         numDeblockAlpha.Value = 1
         numDeblockBeta.Value = 1
@@ -107,14 +107,14 @@ Partial Public Class frmLibx264
     End Sub
 #End Region
 #Region "Fast Decode"
-    Private Sub miFastDecode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miFastDecode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miFastDecode.Click
         chkDeblock.Checked = False
         chkCABAC.Checked = False
         chkWeightB.Checked = False
     End Sub
 #End Region
 #Region "Grain"
-    Private Sub miGrain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miGrain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miGrain.Click
         chkDeblock.Checked = True
         numDeblockAlpha.Value = -2
         numDeblockBeta.Value = -2
@@ -132,21 +132,21 @@ Partial Public Class frmLibx264
     End Sub
 #End Region
 #Region "PSNR"
-    Private Sub miPSNR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miPSNR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miPSNR.Click
         AQMode = "0"
         numPsyRD.Value = 0
         numPsyTrellis.Value = 0
     End Sub
 #End Region
 #Region "SSIM"
-    Private Sub miSSIM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miSSIM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miSSIM.Click
         AQMode = "2"
         numPsyRD.Value = 0
         numPsyTrellis.Value = 0
     End Sub
 #End Region
 #Region "Touhou"
-    Private Sub miTouhou_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miTouhou_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miTouhou.Click
         chkDeblock.Checked = True
         numDeblockAlpha.Value = -1
         numDeblockBeta.Value = -1
@@ -189,7 +189,7 @@ Partial Public Class frmLibx264
     End Sub
 #End Region
 #Region "UltraFast"
-    Private Sub miUltraFast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miUltraFast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miUltraFast.Click
         ' Every speed preset starts from the safe defaults so that values from an earlier preset
         ' or tuning do not carry over. The lines after this only list where the preset differs
         ' from those defaults.
@@ -215,7 +215,7 @@ Partial Public Class frmLibx264
     End Sub
 #End Region
 #Region "Super Fast"
-    Private Sub miSuperFast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miSuperFast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miSuperFast.Click
         PresetDefault()
         chkMBTree.Checked = False
         MEMethod = "dia"
@@ -230,7 +230,7 @@ Partial Public Class frmLibx264
     End Sub
 #End Region
 #Region "Very Fast"
-    Private Sub miVeryFast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miVeryFast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miVeryFast.Click
         PresetDefault()
         chkMixedReferences.Checked = False
         numRCLookahead.Value = 10
@@ -241,7 +241,7 @@ Partial Public Class frmLibx264
     End Sub
 #End Region
 #Region "Faster"
-    Private Sub miFaster_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miFaster_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miFaster.Click
         PresetDefault()
         chkMixedReferences.Checked = False
         numRCLookahead.Value = 20
@@ -252,7 +252,7 @@ Partial Public Class frmLibx264
     End Sub
 #End Region
 #Region "Fast"
-    Private Sub miFast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miFast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miFast.Click
         PresetDefault()
         numRCLookahead.Value = 30
         numReferenceFrames.Value = 2
@@ -261,12 +261,12 @@ Partial Public Class frmLibx264
     End Sub
 #End Region
 #Region "Medium"
-    Private Sub miMedium_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miMedium_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miMedium.Click
         PresetDefault()
     End Sub
 #End Region
 #Region "Slow"
-    Private Sub miSlow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miSlow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miSlow.Click
         PresetDefault()
         BFrameAdaptive = 2
         DirectPred = "auto"
@@ -277,7 +277,7 @@ Partial Public Class frmLibx264
     End Sub
 #End Region
 #Region "Slower"
-    Private Sub miSlower_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miSlower_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miSlower.Click
         PresetDefault()
         BFrameAdaptive = 2
         DirectPred = "auto"
@@ -290,7 +290,7 @@ Partial Public Class frmLibx264
     End Sub
 #End Region
 #Region "VerySlow"
-    Private Sub miVerySlow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miVerySlow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miVerySlow.Click
         PresetDefault()
         BFrameAdaptive = 2
         BFrames = CStr(8)
@@ -360,7 +360,7 @@ Partial Public Class frmLibx264
 
 #Region "Buttons"
 
-    Private Sub frmLibx264_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmLibx264_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'save a 'backup' of what's currently stored in memory so if the user hits cancel, we have something to do
         Dim xml As New Xml.XmlDocument
         ' The snapshot must be taken before the user can edit anything, because the controls
@@ -380,32 +380,32 @@ Partial Public Class frmLibx264
             pSlider.Show()
         End If
     End Sub
-    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         'the data should already be saved since you can't cancel it
         Me.Close()
     End Sub
-    Private Sub cmdRestoreDefaults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdRestoreDefaults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRestoreDefaults.Click
         LoadSafeDefaults()
     End Sub
     ''' <summary>
     ''' Restores the snapshot from Load; Restore Defaults loads the safe defaults instead.
     ''' </summary>
-    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         'load from the backup we saved, then close the dialog
         LoadPreset_XMLElement_FFCoder(CancelBackup)
         Me.Close()
     End Sub
-    Private Sub imgX264Logo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Visits the x264 homepage
+    Private Sub imgX264Logo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgX264Logo.Click 'Visits the x264 homepage
         Process.Start("http://www.videolan.org/developers/x264.html")
     End Sub
-    Private Sub cmdZoneAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdZoneAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZoneAdd.Click
         frmAddZoneX264.ShowDialog()
     End Sub
-    Private Sub cmdZonesClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdZonesClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZonesClear.Click
         ' Removes every zone at once; single zones cannot be removed here.
         Me.txtZones.Text = ""
     End Sub
-    Private Sub chkWeightP_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkWeightP_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkWeightP.CheckedChanged
         ' The weighted-P mode is editable only while weighted P prediction is enabled.
         Me.cmbWeightP.Enabled = Me.chkWeightP.Checked
     End Sub
@@ -414,7 +414,7 @@ Partial Public Class frmLibx264
     ''' AQ mode "0" means AQ is off, so the strength box is disabled because its value would not be
     ''' used.
     ''' </summary>
-    Private Sub cmbAQMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbAQMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAQMode.SelectedIndexChanged
         If AQMode <> "0" Then 'disabled 
             Me.numAQStrength.Enabled = True
         Else
@@ -426,14 +426,14 @@ Partial Public Class frmLibx264
     ''' Fake interlacing only applies to progressive output, so it is enabled only while Progressive
     ''' is selected.
     ''' </summary>
-    Private Sub optProgressive_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub optProgressive_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optProgressive.CheckedChanged
         Me.chkFakeInterlaced.Enabled = Me.optProgressive.Checked
     End Sub
 
     ''' <summary>
     ''' Field order matters only for interlaced output.
     ''' </summary>
-    Private Sub optInterlaced_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub optInterlaced_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optInterlaced.CheckedChanged
         Me.cmbFieldOrder.Enabled = Me.optInterlaced.Checked
     End Sub
 

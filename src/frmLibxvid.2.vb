@@ -438,4 +438,90 @@ Partial Public Class frmLibxvid
 	End Property
 #End Region
 
+	Public Sub Initialize()
+		Threading.Thread.CurrentThread.CurrentCulture = CULTURE_EN_US
+		' The designer lists the profiles as text; each becomes an XvidProfile whose ID is the
+		' text before " - ".
+		Dim names As New List(Of String)
+		For Each o As Object In cmbProfile.Items
+			names.Add(o.ToString)
+		Next
+		cmbProfile.Items.Clear()
+		For Each n As String In names
+			Dim i As Integer = n.IndexOf(" - ")
+			If i < 0 Then
+				cmbProfile.Items.Add(New XvidProfile(n.ToLower, n))
+			Else
+				cmbProfile.Items.Add(New XvidProfile(n.Substring(0, i), n))
+			End If
+		Next
+		cmbVideoMode.SelectedIndex = 0
+		cmbMEQuality.SelectedIndex = 6
+		cmbVHQ.SelectedIndex = 1
+		cmbFieldOrder.SelectedIndex = 0
+		cmbFourCC.SelectedIndex = 0
+		Profile = "unrestricted"
+		miQuickLoad.Tag = New PresetMenuItem(folder_presets_codec_libxvid, AddressOf miQuickLoadItem_Click)
+		AddHandler miQuickLoad.DropDownOpening, AddressOf PresetMenuItem_DropDownOpening
+	End Sub
+
+	Public Sub EncoderChanged()
+		If SelectedEncoder Is Nothing Then Exit Sub
+		lblTargetSizeEnabled.Visible = (SelectedEncoder.Name = "auto" And frmMain.TargetSizeEnabled)
+		pEncodingMode.Visible = Not lblTargetSizeEnabled.Visible
+		pSlider.Visible = Not lblTargetSizeEnabled.Visible
+	End Sub
+
+#Region "FFmpeg"
+	''' <summary>
+	''' Options after ffmpeg's "-vcodec libxvid". Two-pass encodes name their pass log after the
+	''' target file and add it to the job's log list.
+	''' </summary>
+	Public Function FFmpegOptions(ByRef j As Job, ByVal PassNumber As Integer) As String
+		Dim s As String = ""
+
+		If SelectedEncoder.Name = "auto" And frmMain.TargetSizeEnabled Then
+			s &= " -b:v %VBITRATE%"
+		Else
+			Select Case cmbVideoMode.SelectedIndex
+				Case 0, 2 : s &= " -b:v " & numBitrate.Value.ToString & "k"
+				Case 1 : s &= " -qscale:v " & numQuantizer.Value.ToString
+			End Select
+		End If
+
+		s &= " -threads " & frmOptions.GetThreadCount_Xvid.ToString
+
+		If TwoPass Then
+			Dim LogFN As String = j.TargetFile.q
+			j.PassLogFiles.Add(LogFN & "-0.log")
+			s &= " -pass " & PassNumber.ToString & " -passlogfile """ & LogFN & """"
+		End If
+
+		s &= " -g " & numKeyIntMax.Value.ToString
+		s &= " -bf " & BFrames
+		If chkBFrames.Checked Then
+			s &= " -b_qfactor " & (numBFrameQRatio.Value / 100).ToString
+			s &= " -b_qoffset " & (numBFrameQOffset.Value / 100).ToString
+		End If
+
+		s &= " -qmin " & numQMinPFrame.Value.ToString & " -qmax " & numQMaxPFrame.Value.ToString
+		s &= " -me_quality " & Math.Max(cmbMEQuality.SelectedIndex, 0).ToString
+		If cmbVHQ.SelectedIndex > 0 Then s &= " -mbd rd"
+		If chkTrellis.Checked Then s &= " -trellis 1"
+		If chkGMC.Checked Then s &= " -gmc 1"
+		If chkLumiMask.Checked Then s &= " -lumi_aq 1"
+		If QuantType = "mpeg" Then s &= " -mpeg_quant 1"
+
+		Dim flags As String = ""
+		If chkQPEL.Checked Then flags &= "+qpel"
+		If chkMV4.Checked Then flags &= "+mv4"
+		If chkGRAY.Checked Then flags &= "+gray"
+		If chkClosedGOP.Checked Then flags &= "+cgop"
+		If chkInterlaced.Checked Then flags &= "+ildct"
+		If flags <> "" Then s &= " -flags " & flags
+
+		Return s
+	End Function
+#End Region
+
 End Class

@@ -238,7 +238,7 @@ Partial Public Class frmLibxvid
         End If
     End Sub
 
-    Private Sub miImport_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub miImport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles miImport.Click
         If dlgPresetImport.ShowDialog() = Windows.Forms.DialogResult.OK Then
             MsgLog = ""
             Me.Cursor = Cursors.WaitCursor
@@ -270,7 +270,7 @@ Partial Public Class frmLibxvid
     ''' Enables only the controls that apply to the chosen mode. Imported modes 2 to 4 all land on
     ''' index 2.
     ''' </summary>
-    Private Sub cmbVideoMode_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbVideoMode_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbVideoMode.SelectedIndexChanged
         Select Case cmbVideoMode.SelectedIndex
             Case 0 ' Single Pass
                 numBitrate.Enabled = True
@@ -344,7 +344,7 @@ Partial Public Class frmLibxvid
         End If
     End Sub
 
-    Private Sub frmLibxvid_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmLibxvid_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Snapshot of the settings as they were when the form opened. Cancel restores it.
         CancelBackup = GetPreset_XMLElement_FFCoder(New XmlDocument)
 
@@ -362,31 +362,31 @@ Partial Public Class frmLibxvid
 
     End Sub
 
-    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Me.Close()
     End Sub
 
-    Private Sub cmdRestoreDefaults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdRestoreDefaults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRestoreDefaults.Click
         ' Uses the built-in libxvid defaults, not default.xml in the presets folder.
         LoadSafeDefaults()
     End Sub
 
-    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         ' The snapshot is restored before closing, so leaving through Cancel discards every change
         ' made in this session, including loaded presets.
         LoadPreset_XMLElement_FFCoder(CancelBackup)
         Me.Close()
     End Sub
 
-    Private Sub imgXVIDLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub imgXVIDLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgXVIDLogo.Click
         Process.Start("http://www.xvid.org/")
     End Sub
 
-    Private Sub cmdZoneAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdZoneAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZoneAdd.Click
         frmAddZoneXVID.ShowDialog()
     End Sub
 
-    Private Sub cmdZonesClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdZonesClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZonesClear.Click
         txtZones.Text = ""
     End Sub
 End Class

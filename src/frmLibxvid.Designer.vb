@@ -1,5 +1,48 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmLibxvid
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents cmdRestoreDefaults As System.Windows.Forms.Button
+    Friend WithEvents cmdCancel As System.Windows.Forms.Button
+    Friend WithEvents cmdOK As System.Windows.Forms.Button
+    Friend WithEvents miImport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tabGeneral As System.Windows.Forms.TabPage
+    Friend WithEvents FlowLayoutPanel6 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lblSlider1 As System.Windows.Forms.Label
+    Friend WithEvents lblSlider2 As System.Windows.Forms.Label
+    Friend WithEvents imgXVIDLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents TableLayoutPanel9 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblVBVPeakRate As System.Windows.Forms.Label
+    Friend WithEvents lblVBVBuffer As System.Windows.Forms.Label
+    Friend WithEvents lblVBVMaxrate As System.Windows.Forms.Label
+    Friend WithEvents lblProfile As System.Windows.Forms.Label
+    Friend WithEvents lblFourCC As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel10 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblKFReduction As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel11 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel12 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents tabZones As System.Windows.Forms.TabPage
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents cmdZonesClear As System.Windows.Forms.Button
+    Friend WithEvents cmdZoneAdd As System.Windows.Forms.Button
+    Friend WithEvents tt As System.Windows.Forms.ToolTip
 
     Friend WithEvents pForm As System.Windows.Forms.Panel
     Friend WithEvents tcMain As System.Windows.Forms.TabControl

@@ -186,7 +186,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub miAddAVS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miAddAVS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miAddAVS.Click
 
     End Sub
 
@@ -235,7 +235,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub frmMain_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub frmMain_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop, lvFiles.DragDrop
 
         Dim files As New List(Of FileToAdd)
 
@@ -253,7 +253,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub frmMain_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub frmMain_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter, lvFiles.DragEnter
 
         ' Only file drops are accepted. Other data leaves Effect at None, so the drop is refused.
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
@@ -469,6 +469,12 @@ Partial Public Class frmMain
 
     End Sub
 
+    Private Sub miMerge_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles miMerge.Click, miVideoJoiner.Click
+
+        frmMerge.ShowDialog()
+
+    End Sub
+
     Private Sub miAboutFFCoder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles miAboutFFCoder.Click
 
         frmAbout.ShowDialog()
@@ -570,6 +576,8 @@ Partial Public Class frmMain
                     If SelectedJob.SelectedAudioStream Is Nothing AndAlso object.ReferenceEquals(audiofile, SelectedJob.SelectedAudioFile) Then menuitem.Checked = True
                 Next
 
+                miAudioTrack.DropDownItems.Add("Load Audio File...", Nothing, AddressOf LoadAudioFile)
+
                 If miAudioTrack.DropDownItems.Count < 2 Then miAudioTrack.Visible = False
 
             Else
@@ -599,6 +607,8 @@ Partial Public Class frmMain
                     If SelectedJob.SelectedSubStream Is Nothing AndAlso SelectedJob.SelectedSubFile = subfilename Then menuitem.Checked = True
                 Next
 
+                miSubtitleTrack.DropDownItems.Add("Load Subtitle File...", Nothing, AddressOf LoadSubFile)
+
                 If miSubtitleTrack.DropDownItems.Count < 2 Then miSubtitleTrack.Visible = False
 
             Else
@@ -612,6 +622,7 @@ Partial Public Class frmMain
 
             'cmsFileDuration
             miDuration.Visible = True
+            miInputFramerate.Visible = True
 
             'SaveStream
             If (SelectedJob.SourceFile.Audio.Count > 0 Or SelectedJob.SourceFile.Video.Count > 0) And Not SelectedJob.IsAVS Then
@@ -774,7 +785,7 @@ Partial Public Class frmMain
 
         ' The crop, image and trim dialogs act on SelectedJob, so they are not opened without one.
         If SelectedJob IsNot Nothing Then
-            frmAutoCrop.ShowDialog()
+            frmCropAndPad.ShowDialog()
         End If
 
     End Sub
@@ -792,7 +803,7 @@ Partial Public Class frmMain
 
         If SelectedJob IsNot Nothing Then
 
-            Dim JobDuration As New frmTrim
+            Dim JobDuration As New frmDuration
             JobDuration.ShowTrimDialog(SelectedJob)
 
         End If

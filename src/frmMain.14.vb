@@ -462,14 +462,14 @@ Partial Public Class frmMain
         Return CheckIfHaaliIsInstalled()
     End Function
 
-    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         AppExit()
     End Sub
 
     Dim AvailableWidth As Integer
     Private formWidthMin, formHeightMin As Integer
 
-    Private Sub frmMain_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         ' If either side is below the minimum, both are reset. For example, a wide but short
         ' window also loses its extra width.
         If ClientSize.Width < formWidthMin Or ClientSize.Height < formHeightMin Then
@@ -488,7 +488,7 @@ Partial Public Class frmMain
         RemoveTextSelection(Me)
     End Sub
 
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Opacity = 0 ' for some reason, this part seems to make the app start a bit slow... so let's hide the form for now, and then show it in tmrLoad_Tick
         tmrLoad.Start()
     End Sub

@@ -65,10 +65,10 @@ Partial Public Class frmMain
             Case "ljpeg", "jpegls" : xmlRoot.AppendChild(frmLJPEG.GetPreset_XMLElement(xmlDoc))
             Case "dnxhd" : xmlRoot.AppendChild(frmDNxHD.GetPreset_XMLElement(xmlDoc))
             Case "dirac" : xmlRoot.AppendChild(frmDirac.GetPreset_XMLElement(xmlDoc))
-            Case "dv" : xmlRoot.AppendChild(frmDV.GetPreset_XMLElement(xmlDoc))
+            Case "dvvideo" : xmlRoot.AppendChild(frmDV.GetPreset_XMLElement(xmlDoc))
             Case "vfw" : xmlRoot.AppendChild(frmVFW.GetPreset_XMLElement(xmlDoc))
             Case "libtheora" : xmlRoot.AppendChild(frmTheora.GetPreset_XMLElement(xmlDoc))
-            Case "libvpx" : xmlRoot.AppendChild(frmVP8.GetPreset_XMLElement(xmlDoc))
+            Case "vp8" : xmlRoot.AppendChild(frmVP8.GetPreset_XMLElement(xmlDoc))
         End Select
 
         '--- Subtitles Embed ---

@@ -94,7 +94,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub cmdMuxerConfig_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdMuxerConfig_Click(sender As System.Object, e As System.EventArgs) Handles cmdMuxerConfig.Click
 
         Select Case modMain.SelectedFileFormat
             Case "mpeg_menc"
@@ -391,8 +391,7 @@ Partial Public Class frmMain
                     Case "h261", "h263", "h263p", "mpeg1video", "mpeg2video", "mpeg4", "msmpeg4", "msmpeg4v1", "msmpeg4v2", "rv10", "rv20", "wmv1", "wmv2", "flv"
                         s &= frmLibavcVideo.FFmpegOptions(j, PassNumber)
                     Case "snow"
-                        ' Any pass number other than 0 passes True.
-                        s &= frmSnow.getFFmpegOptions(PassNumber <> 0)
+                        s &= frmSnow.getFFmpegOptions(PassNumber = 1)
                     Case "ffv1"
                         s &= frmFFv1.getFFmpegOptions
                     Case "ffvhuff"

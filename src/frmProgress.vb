@@ -117,7 +117,7 @@ Public Class frmProgress
     ''' <summary>
     ''' The position is in seconds, or h:mm:ss where ffmpeg prints its time that way.
     ''' </summary>
-    Public Shared Function PositionSeconds(ByVal Position As String) As Double
+    Private Shared Function PositionSeconds(ByVal Position As String) As Double
         Dim ts As TimeSpan
         If Position.Contains(":") AndAlso TimeSpan.TryParse(Position.Trim, ts) Then Return ts.TotalSeconds
         Return Val(Position)

@@ -697,8 +697,10 @@ Public Module modClasses
 			End Try
 		End Sub
 		Public Sub SuspendProcessTree() Implements IEncoder.SuspendProcessTree
+			If IsRunning Then ProcManagerTool.SuspendProcess(Me.ExeName)
 		End Sub
 		Public Sub ResumeProcessTree() Implements IEncoder.ResumeProcessTree
+			If IsRunning Then ProcManagerTool.ResumeProcess(Me.ExeName)
 		End Sub
 #End Region
 

@@ -36,7 +36,7 @@ Public Module modFFmpeg
             exp_progress_percent = New Regex("")
             ' The progress patterns capture only the part before any decimal point. For "size=
             ' 1024kB" the group is " 1024", leading spaces included.
-            exp_position = New Regex("time=([ 0-9]+)[.]?[0-9]*")
+            exp_position = New Regex("time=([ 0-9:]+)[.]?[0-9]*")
             exp_frames = New Regex("frame=([ 0-9]+)")
             exp_fps = New Regex("fps=([ 0-9]+)[.]?[0-9]*")
             exp_bitrate = New Regex("bitrate=([ 0-9]+)[.]?[0-9]*kbits")

@@ -5,5 +5,11 @@
 Namespace Global.Dotnetrix.Controls
     Public Class TrackBar
         Inherits System.Windows.Forms.TrackBar
+
+        ' The designers give it a transparent BackColor, which the Windows Forms TrackBar refuses
+        ' unless the style allows it.
+        Public Sub New()
+            SetStyle(System.Windows.Forms.ControlStyles.SupportsTransparentBackColor, True)
+        End Sub
     End Class
 End Namespace

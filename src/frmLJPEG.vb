@@ -1,0 +1,52 @@
+Imports System.Xml
+
+Public Class frmLJPEG
+
+    Private CancelBackup As XmlElement
+
+    Public Sub Initialize()
+        System.Threading.Thread.CurrentThread.CurrentCulture = CULTURE_EN_US
+    End Sub
+
+    Public Function getFFmpegOptions() As String
+        Dim s As String = ""
+        s &= " -pred " & {"left", "plane", "median"}(cmbPrediction.SelectedIndex)
+        ' ljpeg takes the limited-range YUV of most sources only below strict compliance.
+        If SelectedVideoCodec = "ljpeg" Then s &= " -strict -1"
+        Return s
+    End Function
+
+    Public Function GetPreset_XMLElement(ByRef ParentDoc As XmlDocument) As XmlElement
+        Dim XMLElem As XmlElement = ParentDoc.CreateElement("Preset-Codec-Video")
+        XML_AppendAttribute(ParentDoc, XMLElem, "Codec", "ljpeg")
+        XML_AppendAttribute(ParentDoc, XMLElem, "Version", "1.0")
+        XML_AppendChildElement(ParentDoc, XMLElem, "Prediction", CStr(cmbPrediction.SelectedIndex))
+        Return XMLElem
+    End Function
+
+    Public Function LoadPreset_XMLElement(ByVal root As XmlElement) As Boolean
+        Try
+            Select Case root.Attributes("Version").Value
+                Case "1.0"
+                    XML_LoadOption(root, "Prediction", cmbPrediction, 0, False)
+                    Return True
+            End Select
+        Catch ex As Exception
+            MsgLog &= ex.StackTrace & vbCrLf
+        End Try
+        Return False
+    End Function
+
+    Public Sub LoadSafeDefaults()
+        LoadPreset_XMLElement(DefaultSettings("ljpeg"))
+    End Sub
+
+    Private Sub frmLJPEG_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then CancelBackup = GetPreset_XMLElement(New XmlDocument)
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        LoadPreset_XMLElement(CancelBackup)
+    End Sub
+
+End Class

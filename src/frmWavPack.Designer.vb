@@ -1,0 +1,143 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmWavPack
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.cmbCompression = New System.Windows.Forms.ComboBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.numExtra = New System.Windows.Forms.NumericUpDown()
+        Me.cmdOK = New System.Windows.Forms.Button()
+        Me.cmdCancel = New System.Windows.Forms.Button()
+        Me.pButtons = New System.Windows.Forms.FlowLayoutPanel()
+        Me.pForm = New System.Windows.Forms.TableLayoutPanel()
+        CType(Me.numExtra, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pForm.SuspendLayout()
+        Me.pButtons.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'pForm
+        '
+        Me.pForm.AutoSize = True
+        Me.pForm.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.pForm.ColumnCount = 2
+        Me.pForm.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.pForm.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.pForm.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pForm.Name = "pForm"
+        Me.pForm.Padding = New System.Windows.Forms.Padding(6)
+        Me.pForm.RowCount = 3
+        '
+        'Label1
+        '
+        Me.Label1.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.Label1.AutoSize = True
+        Me.Label1.Name = "Label1"
+        Me.Label1.Text = "Compression:"
+        Me.pForm.Controls.Add(Me.Label1, 0, 0)
+        '
+        'cmbCompression
+        '
+        Me.cmbCompression.Name = "cmbCompression"
+        Me.cmbCompression.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbCompression.Size = New System.Drawing.Size(150, 23)
+        Me.cmbCompression.Items.AddRange(New Object() {"fast", "normal", "high", "very high"})
+        Me.cmbCompression.SelectedIndex = 1
+        Me.pForm.Controls.Add(Me.cmbCompression, 1, 0)
+        '
+        'Label2
+        '
+        Me.Label2.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.Label2.AutoSize = True
+        Me.Label2.Name = "Label2"
+        Me.Label2.Text = "Extra processing:"
+        Me.pForm.Controls.Add(Me.Label2, 0, 1)
+        '
+        'numExtra
+        '
+        Me.numExtra.Name = "numExtra"
+        Me.numExtra.Minimum = New Decimal(New Integer() {0, 0, 0, 0})
+        Me.numExtra.Maximum = New Decimal(New Integer() {6, 0, 0, 0})
+        Me.numExtra.Value = New Decimal(New Integer() {0, 0, 0, 0})
+        Me.numExtra.Size = New System.Drawing.Size(80, 23)
+        Me.numExtra.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.pForm.Controls.Add(Me.numExtra, 1, 1)
+        Me.pForm.Controls.Add(Me.pButtons, 0, 2)
+        Me.pForm.SetColumnSpan(Me.pButtons, 2)
+        '
+        'pButtons
+        '
+        Me.pButtons.AutoSize = True
+        Me.pButtons.Anchor = System.Windows.Forms.AnchorStyles.Right
+        Me.pButtons.Controls.Add(Me.cmdOK)
+        Me.pButtons.Controls.Add(Me.cmdCancel)
+        Me.pButtons.Name = "pButtons"
+        '
+        'cmdOK
+        '
+        Me.cmdOK.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.cmdOK.Name = "cmdOK"
+        Me.cmdOK.Size = New System.Drawing.Size(90, 28)
+        Me.cmdOK.Text = "OK"
+        Me.cmdOK.UseVisualStyleBackColor = True
+        '
+        'cmdCancel
+        '
+        Me.cmdCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.cmdCancel.Name = "cmdCancel"
+        Me.cmdCancel.Size = New System.Drawing.Size(90, 28)
+        Me.cmdCancel.Text = "Cancel"
+        Me.cmdCancel.UseVisualStyleBackColor = True
+        '
+        'frmWavPack
+        '
+        Me.AcceptButton = Me.cmdOK
+        Me.CancelButton = Me.cmdCancel
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.AutoSize = True
+        Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.ClientSize = New System.Drawing.Size(300, 100)
+        Me.Controls.Add(Me.pForm)
+        Me.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.Name = "frmWavPack"
+        Me.ShowIcon = False
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "WavPack"
+        CType(Me.numExtra, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pButtons.ResumeLayout(False)
+        Me.pForm.ResumeLayout(False)
+        Me.pForm.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cmbCompression As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents numExtra As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cmdOK As System.Windows.Forms.Button
+    Friend WithEvents cmdCancel As System.Windows.Forms.Button
+    Friend WithEvents pButtons As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents pForm As System.Windows.Forms.TableLayoutPanel
+End Class
