@@ -40,10 +40,10 @@ Public Class frmAMR
     End Property
 
     ''' <summary>
-    ''' Options for ffmpeg, after "-acodec", e.g. " -ab 12200".
+    ''' Options for ffmpeg, after "-acodec", e.g. " -b:a 12200".
     ''' </summary>
     Public Function FFmpegOptions() As String
-        Return " -ab " & Bitrate
+        Return " -b:a " & Bitrate
     End Function
 
     Function GetPreset_XMLElement(ByRef ParentDoc As XmlDocument) As XmlElement

@@ -9,7 +9,7 @@ Public Class frmExternalTools
         Dim missingCritical As Boolean = False
         For Each tool As Object In New Object() {FFmpegEncoder, MPlay, MEnc, FF2TheoraEnc, X264Enc, XvidEnc, LameEnc, FaacEnc, NeroAACEnc, OggEncoder, Avs2AviEnc, WavPackEnc, MKVMergeEnc, MP4BoxEnc, FLACEnc, MPCEnc, APEEnc, SpeexEnc, TTAEnc, ShortenEnc, OFREnc, Avs2YuvEnc, WaviEnc, FFIndexTool, DGIndexTool, NirCMDTool, MPUI}
             If tool Is Nothing Then Continue For
-            Dim item As ListViewItem = lvTools.Items.Add(CStr(tool.FullName))
+            Dim item As ListViewItem = lvTools.Items.Add(If(CStr(tool.FullName) <> "", CStr(tool.FullName), CStr(tool.Name)))
             If tool.IsAvailable Then
                 item.SubItems.Add("OK")
                 item.SubItems.Add(CStr(tool.ExePath))

@@ -31,11 +31,11 @@ Public Class frmLibavcAudio
     End Sub
 
     ''' <summary>
-    ''' Options for ffmpeg, after "-acodec", e.g. " -ab 128k".
+    ''' Options for ffmpeg, after "-acodec", e.g. " -b:a 128k".
     ''' </summary>
     Public Function FFmpegOptions() As String
         If Not numBitrate.Enabled Then Return ""
-        Return " -ab " & numBitrate.Value.ToString("0", CULTURE_EN_US) & "k"
+        Return " -b:a " & numBitrate.Value.ToString("0", CULTURE_EN_US) & "k"
     End Function
 
     ''' <summary>

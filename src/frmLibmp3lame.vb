@@ -22,12 +22,12 @@ Public Class frmLibmp3lame
     End Sub
 
     ''' <summary>
-    ''' Options for ffmpeg, after "-acodec libmp3lame", e.g. " -ab 128k".
+    ''' Options for ffmpeg, after "-acodec libmp3lame", e.g. " -b:a 128k".
     ''' </summary>
     Public Function FFmpegOptions() As String
-        If optQuality.Checked Then Return " -aq " & trbQuality.Value
-        If chkCBR.Checked Then Return " -ab " & trbBitrate.Value & "k"
-        Return " -ab " & trbBitrate.Value & "k -abr 1"
+        If optQuality.Checked Then Return " -q:a " & trbQuality.Value
+        If chkCBR.Checked Then Return " -b:a " & trbBitrate.Value & "k"
+        Return " -b:a " & trbBitrate.Value & "k -abr 1"
     End Function
 
     ''' <summary>

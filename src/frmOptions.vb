@@ -3,6 +3,7 @@ Imports System.Xml
 Public Class frmOptions
 
     Private CancelBackup As XmlElement
+    Private TabToOpen As String = ""
 
     Public Sub Initialize()
         System.Threading.Thread.CurrentThread.CurrentCulture = CULTURE_EN_US
@@ -45,8 +46,16 @@ Public Class frmOptions
     End Function
 
     Public Sub OpenTab(ByVal tabName As String)
-        tcOptions.SelectedTab = tcOptions.TabPages(tabName)
+        TabToOpen = tabName
         Me.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' The tab is switched once the window is shown; Mono ignores the switch before that.
+    ''' </summary>
+    Private Sub frmOptions_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        If TabToOpen <> "" Then tcOptions.SelectedTab = tcOptions.TabPages(TabToOpen)
+        TabToOpen = ""
     End Sub
 
     Public Function GetPreset_XMLElement(ByRef ParentDoc As XmlDocument) As XmlElement

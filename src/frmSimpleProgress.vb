@@ -68,13 +68,15 @@ Public Class frmSimpleProgress
         RunWorker.ActiveTask = RunJob.TaskList(TaskIndex)
         lblTask.Text = "[" & (TaskIndex + 1).ToString & "/" & RunJob.TaskList.Count.ToString & "] " & RunWorker.ActiveTask.Description
         lblStatus.Text = ""
-        RunWorker.ExecuteActiveTask(AddressOf Task_Exited)
-        If Not RunWorker.ActiveEncoderInstance.IsAvailable Then
+        Try
+            RunWorker.ExecuteActiveTask(AddressOf Task_Exited)
+            If Not RunWorker.ActiveEncoderInstance.IsAvailable Then Throw New IO.FileNotFoundException(RunWorker.ActiveEncoderInstance.ExeName & " is missing!")
+        Catch ex As Exception
             RunWorker.ProgressTimer.Stop()
-            txtLog.AppendText(RunWorker.ActiveEncoderInstance.ExeName & " is missing!" & vbCrLf)
+            txtLog.AppendText(ex.Message & vbCrLf)
             Failed = True
             Finish()
-        End If
+        End Try
     End Sub
 
     Private Sub Task_Exited(ByVal sender As Object, ByVal e As System.EventArgs)

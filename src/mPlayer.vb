@@ -249,8 +249,9 @@ Public Module modMPlayer
 
         End Sub
         Public Sub QuitMPlayer()
-            ' "quit" is written to the player before its process tree is killed.
-            Me.WriteToStdInput("quit ")
+            ' "quit" is written to a running player before its process tree is killed; the pipe
+            ' of one that has exited (e.g. after getInfo) is closed.
+            If Me.IsRunning Then Me.WriteToStdInput("quit ")
             Call Me.KillProcessTree()
         End Sub
         Public Sub LoadFile(ByVal Source As String)
