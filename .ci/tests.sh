@@ -9,7 +9,7 @@ ln -sfn "$PWD/stubs/tools" "$out/bin"
 export MONO_IOMAP=all
 set +e
 xvfb-run -a -s "-screen 0 1280x1024x24" mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe \
-    "$out/FFCoder.Tests.dll" -parallel none 2>&1 | tee /tmp/ffcoder-tests.log
+    "$out/FFCoder.Tests.dll" -parallel none -noshadow 2>&1 | tee /tmp/ffcoder-tests.log
 rc=${PIPESTATUS[0]}
 set -e
 line=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+" /tmp/ffcoder-tests.log | tail -1)

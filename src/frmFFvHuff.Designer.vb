@@ -19,7 +19,6 @@ Partial Class frmFFvHuff
     Private Sub InitializeComponent()
         Me.lblPrediction = New System.Windows.Forms.Label()
         Me.cmbPrediction = New System.Windows.Forms.ComboBox()
-        Me.lblContext = New System.Windows.Forms.Label()
         Me.chkContext = New System.Windows.Forms.CheckBox()
         Me.cmdOK = New System.Windows.Forms.Button()
         Me.cmdCancel = New System.Windows.Forms.Button()
@@ -36,10 +35,6 @@ Partial Class frmFFvHuff
         Me.cmbPrediction.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbPrediction.Size = New System.Drawing.Size(180, 23)
         Me.cmbPrediction.Items.AddRange(New Object() {"Left", "Plane", "Median"})
-        Me.lblContext.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.lblContext.AutoSize = True
-        Me.lblContext.Name = "lblContext"
-        Me.lblContext.Text = ""
         Me.chkContext.Name = "chkContext"
         Me.chkContext.AutoSize = True
         Me.chkContext.Text = "Per-frame Huffman tables"
@@ -66,7 +61,6 @@ Partial Class frmFFvHuff
         Me.pForm.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.pForm.Controls.Add(Me.lblPrediction, 0, 0)
         Me.pForm.Controls.Add(Me.cmbPrediction, 1, 0)
-        Me.pForm.Controls.Add(Me.lblContext, 0, 1)
         Me.pForm.Controls.Add(Me.chkContext, 1, 1)
         Me.pForm.Controls.Add(Me.pButtons, 0, 2)
         Me.pForm.RowCount = 3
@@ -99,7 +93,6 @@ Partial Class frmFFvHuff
 
     Friend WithEvents lblPrediction As System.Windows.Forms.Label
     Friend WithEvents cmbPrediction As System.Windows.Forms.ComboBox
-    Friend WithEvents lblContext As System.Windows.Forms.Label
     Friend WithEvents chkContext As System.Windows.Forms.CheckBox
     Friend WithEvents cmdOK As System.Windows.Forms.Button
     Friend WithEvents cmdCancel As System.Windows.Forms.Button

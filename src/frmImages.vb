@@ -1,8 +1,5 @@
-Imports System.IO
-
 ''' <summary>
-''' Saves pictures of the selected file's video, a given number per second, into a folder beside
-''' the output.
+''' Saves pictures of the selected file's video through FFmpeg.SaveImages.
 ''' </summary>
 Public Class frmImages
 
@@ -25,21 +22,20 @@ Public Class frmImages
         End If
     End Sub
 
-    Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOK.Click
+    Private Sub frmImages_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
+        If Not Me.Visible Then Exit Sub
         Dim j As Job = frmMain.SelectedJob
-        Dim folder As String = Path.Combine(OutputFolder, j.SourceFile.Title & "_images")
-        createDirectory(folder)
+        txtStart.Text = getStringFromMillis(0, True)
+        txtEnd.Text = getStringFromMillis(j.SourceFile.General.DurationMillis, True)
+        If j.SourceFile.Video.Count > 0 Then txtSize.Text = j.SourceFile.Video(0).Width & "x" & j.SourceFile.Video(0).Height
+        txtBaseName.Text = j.SourceFile.Title & "_"
+        txtFolder.Text = OutputFolder
+    End Sub
 
-        Dim args As String = frmMain.FFmpegOptions_Source(j)
-        args &= " -i """ & j.SourceFile.q & """ -an -sn"
-        args &= " -r " & numRate.Value.ToString
-        args &= " -f image2 -y """ & Path.Combine(folder, j.SourceFile.Title & "_%05d." & cmbFormat.Text) & """"
-
-        j.TotalDuration = CInt(j.SourceFile.General.DurationMillis / 1000)
-        j.TaskList.Clear()
-        j.TaskList.Add(New Task("ffmpeg", args.Trim, False, "Saving images to '" & folder & "'"))
+    Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOK.Click
+        createDirectory(txtFolder.Text)
+        FFmpegEncoder.SaveImages(frmMain.SelectedJob.SourceFile.q, numRate.Value, CInt(numMaximum.Value), txtStart.Text, txtEnd.Text, cmbFormat.Text, txtSize.Text, txtBaseName.Text, txtFolder.Text)
         Me.Close()
-        frmSimpleProgress.RunTasks(j, "save_images", False)
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdCancel.Click

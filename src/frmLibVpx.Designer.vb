@@ -19,7 +19,6 @@ Partial Class frmLibVpx
     Private Sub InitializeComponent()
         Me.lblEndUsage = New System.Windows.Forms.Label()
         Me.cmbEndUsage = New System.Windows.Forms.ComboBox()
-        Me.lblTwoPass = New System.Windows.Forms.Label()
         Me.chkTwoPass = New System.Windows.Forms.CheckBox()
         Me.lblBitrate = New System.Windows.Forms.Label()
         Me.numBitrate = New System.Windows.Forms.NumericUpDown()
@@ -50,10 +49,6 @@ Partial Class frmLibVpx
         Me.cmbEndUsage.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbEndUsage.Size = New System.Drawing.Size(180, 23)
         Me.cmbEndUsage.Items.AddRange(New Object() {"vbr", "cbr", "cq"})
-        Me.lblTwoPass.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.lblTwoPass.AutoSize = True
-        Me.lblTwoPass.Name = "lblTwoPass"
-        Me.lblTwoPass.Text = ""
         Me.chkTwoPass.Name = "chkTwoPass"
         Me.chkTwoPass.AutoSize = True
         Me.chkTwoPass.Text = "Two passes"
@@ -129,7 +124,6 @@ Partial Class frmLibVpx
         Me.pForm.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.pForm.Controls.Add(Me.lblEndUsage, 0, 0)
         Me.pForm.Controls.Add(Me.cmbEndUsage, 1, 0)
-        Me.pForm.Controls.Add(Me.lblTwoPass, 0, 1)
         Me.pForm.Controls.Add(Me.chkTwoPass, 1, 1)
         Me.pForm.Controls.Add(Me.lblBitrate, 0, 2)
         Me.pForm.Controls.Add(Me.numBitrate, 1, 2)
@@ -177,7 +171,6 @@ Partial Class frmLibVpx
 
     Friend WithEvents lblEndUsage As System.Windows.Forms.Label
     Friend WithEvents cmbEndUsage As System.Windows.Forms.ComboBox
-    Friend WithEvents lblTwoPass As System.Windows.Forms.Label
     Friend WithEvents chkTwoPass As System.Windows.Forms.CheckBox
     Friend WithEvents lblBitrate As System.Windows.Forms.Label
     Friend WithEvents numBitrate As System.Windows.Forms.NumericUpDown

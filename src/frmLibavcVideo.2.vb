@@ -531,10 +531,12 @@ Partial Public Class frmLibavcVideo
 
     ''' <summary>
     ''' The video part of MEncoder's -lavcopts, each option with a leading ":"; the caller writes
-    ''' vcodec and the pass log.
+    ''' vcodec and the pass log. Settings that MEncoder has no suboption for go to libavcodec
+    ''' through its "o=" list.
     ''' </summary>
     Public Function MEncOptions(ByRef j As Job, ByVal PassNumber As Integer) As String
         Dim s As String = ""
+        Dim o As New List(Of String)
         If SelectedEncoder.Name = "auto" And frmMain.TargetSizeEnabled Then
             s &= ":vbitrate=%VBITRATE%"
         Else
@@ -549,8 +551,7 @@ Partial Public Class frmLibavcVideo
         End If
         s &= ":vstrict=" & numVStrict.Value.ToString
         If Aspect <> "" Then s &= ":aspect=" & Aspect
-        If txtRC_equation.Text.Trim <> "" Then s &= ":vrc_eq=" & txtRC_equation.Text.Trim
-        s &= ":vrc_strategy=" & GetSelectedRadioButtonTag(pRCStrategy)
+        If txtRC_equation.Text.Trim <> "" Then o.Add("rc_eq=" & txtRC_equation.Text.Trim)
         s &= ":vratetol=" & numBitrateTolerance.Value.ToString
         If numMaxrate.Value > 0 Then s &= ":vrc_maxrate=" & numMaxrate.Value.ToString
         If numMinrate.Value > 0 Then s &= ":vrc_minrate=" & numMinrate.Value.ToString
@@ -558,16 +559,20 @@ Partial Public Class frmLibavcVideo
             s &= ":vrc_buf_size=" & numBufferSize.Value.ToString
             s &= ":vrc_init_occupancy=" & (numInitialOccupancy.Value / 100).ToString
         End If
-        If numInitialComplexity.Value > 0 Then s &= ":vrc_init_cplx=" & numInitialComplexity.Value.ToString
+        If numInitialComplexity.Value > 0 Then o.Add("rc_init_cplx=" & numInitialComplexity.Value.ToString)
         s &= ":keyint=" & numKeyInt.Value.ToString
-        s &= ":sc_threshold=" & numSCThreshold.Value.ToString & ":sc_factor=" & numSCFactor.Value.ToString
+        o.Add("sc_threshold=" & numSCThreshold.Value.ToString)
         If chkCGOP.Checked Then s &= ":cgop"
         If grpBFrames.Enabled And chkBFrames.Checked Then
             s &= ":vmax_b_frames=" & numBFrameMax.Value.ToString & ":vb_strategy=" & numBFrameStrategy.Value.ToString
             s &= ":brd_scale=" & numBFrameScale.Value.ToString & ":bidir_refine=" & numBFrameRefine.Value.ToString
             s &= ":b_sensitivity=" & numBFrameSensitivity.Value.ToString
         End If
-        If cmbMEMethod.SelectedIndex < 6 Then s &= ":vme=" & cmbMEMethod.SelectedIndex.ToString
+        Select Case cmbMEMethod.Text
+            Case "zero" : o.Add("motion_est=zero")
+            Case "X1" : o.Add("motion_est=xone")
+            Case Else : o.Add("motion_est=epzs")
+        End Select
         s &= ":cmp=" & cmbMECmp.SelectedIndex & ":subcmp=" & cmbSubCmp.SelectedIndex
         s &= ":precmp=" & cmbPreCmp.SelectedIndex & ":mbcmp=" & cmbMBCmp.SelectedIndex
         If numMERange.Value > 0 Then s &= ":me_range=" & numMERange.Value.ToString
@@ -575,20 +580,15 @@ Partial Public Class frmLibavcVideo
         s &= ":last_pred=" & numLastPredictorCount.Value.ToString
         If chkPreME.Checked Then s &= ":preme=" & (cmbPreME.SelectedIndex + 1).ToString Else s &= ":preme=0"
         s &= ":mbd=" & GetSelectedRadioButtonTag(pMBD)
-        If chkQPRD.Checked Then s &= ":qprd"
-        If chkCBP.Enabled And chkCBP.Checked Then s &= ":cbp"
-        If chkMV0.Checked Then s &= ":mv0"
         s &= ":mv0_threshold=" & numMV0Threshold.Value.ToString
         If chkQPEL.Enabled And chkQPEL.Checked Then s &= ":qpel:subq=" & numQPelRefine.Value.ToString
         If chk4MV.Enabled And chk4MV.Checked Then s &= ":v4mv"
         If chkAIC.Enabled And chkAIC.Checked Then s &= ":aic"
         If pQuantType.Enabled And GetSelectedRadioButtonTag(pQuantType) = "mpeg" Then s &= ":mpeg_quant"
         s &= ":vfdct=" & Math.Max(cmbDCT.SelectedIndex, 0).ToString
-        If chkQNS.Checked Then s &= ":qns=" & numQNS.Value.ToString
+        If chkQNS.Checked Then o.Add("quantizer_noise_shaping=" & numQNS.Value.ToString)
         If chkTrellis.Checked Then s &= ":trell"
         s &= ":vqmin=" & numQMin.Value.ToString & ":vqmax=" & numQMax.Value.ToString & ":vqdiff=" & numQDiff.Value.ToString
-        If numQBiasIntra.Value <> 0 Then s &= ":ibias=" & numQBiasIntra.Value.ToString
-        If numQBiasInter.Value <> 0 Then s &= ":pbias=" & numQBiasInter.Value.ToString
         s &= ":vi_qfactor=" & numQFactorPI.Value.ToString & ":vi_qoffset=" & numQOffsetPI.Value.ToString
         s &= ":vb_qfactor=" & numQFactorPB.Value.ToString & ":vb_qoffset=" & numQOffsetPB.Value.ToString
         s &= ":vqcomp=" & numQScaleComp.Value.ToString & ":vqblur=" & numQScaleBlur.Value.ToString
@@ -597,19 +597,29 @@ Partial Public Class frmLibavcVideo
         If numMaskTcplx.Value <> 0 Then s &= ":tcplx_mask=" & numMaskTcplx.Value.ToString
         If numMaskScplx.Value <> 0 Then s &= ":scplx_mask=" & numMaskScplx.Value.ToString
         If numMaskPBlock.Value <> 0 Then s &= ":p_mask=" & numMaskPBlock.Value.ToString
-        If numMaskBorder.Value <> 0 Then s &= ":border_mask=" & numMaskBorder.Value.ToString
-        If numElimLuma.Value <> 0 Then s &= ":vlelim=" & numElimLuma.Value.ToString
-        If numElimChroma.Value <> 0 Then s &= ":vcelim=" & numElimChroma.Value.ToString
-        s &= ":lmin=" & numLMin.Value.ToString & ":lmax=" & numLMax.Value.ToString
-        s &= ":mblmin=" & Lambda(numMBLMin.Value) & ":mblmax=" & Lambda(numMBLMax.Value)
-        If chkNAQ.Checked Then s &= ":naq"
+        If numMaskBorder.Value <> 0 Then o.Add("border_mask=" & numMaskBorder.Value.ToString)
+        If numElimLuma.Value <> 0 Then o.Add("luma_elim_threshold=" & numElimLuma.Value.ToString)
+        If numElimChroma.Value <> 0 Then o.Add("chroma_elim_threshold=" & numElimChroma.Value.ToString)
+        o.Add("lmin=" & Lambda(numLMin.Value)) : o.Add("lmax=" & Lambda(numLMax.Value))
+        s &= ":mblmin=" & numMBLMin.Value.ToString & ":mblmax=" & numMBLMax.Value.ToString
+        Dim mpv As String = ""
+        If chkQPRD.Checked Then mpv &= "+qp_rd"
+        If chkCBP.Enabled And chkCBP.Checked Then mpv &= "+cbp_rd"
+        If chkMV0.Checked Then mpv &= "+mv0"
+        If chkNAQ.Checked Then mpv &= "+naq"
+        If mpv <> "" Then o.Add("mpv_flags=" & mpv)
+        Dim flags As String = ""
+        If chkLOWDELAY.Enabled And chkLOWDELAY.Checked Then flags &= "+low_delay"
+        If chkBITEXACT.Checked Then flags &= "+bitexact"
+        If flags <> "" Then o.Add("flags=" & flags)
         If chkPART.Enabled And chkPART.Checked Then s &= ":vdpart"
         If chkALT.Enabled And chkALT.Checked Then s &= ":alt"
-        If chkOBMC.Enabled And chkOBMC.Checked Then s &= ":obmc"
-        If chkUMV.Enabled And chkUMV.Checked Then s &= ":umv"
-        If chkAIV.Enabled And chkAIV.Checked Then s &= ":aiv"
-        If chkSLICE.Enabled And chkSLICE.Checked Then s &= ":ss"
-        Return s
+        If chkNON_LINEAR_Q.Enabled And chkNON_LINEAR_Q.Checked Then o.Add("non_linear_quant=1")
+        If chkOBMC.Enabled And chkOBMC.Checked Then o.Add("obmc=1")
+        If chkUMV.Enabled And chkUMV.Checked Then o.Add("umv=1")
+        If chkAIV.Enabled And chkAIV.Checked Then o.Add("aiv=1")
+        If chkSLICE.Enabled And chkSLICE.Checked Then o.Add("structured_slices=1")
+        Return s & ":o=" & String.Join(",", o.ToArray)
     End Function
 
 #Region "Form"

@@ -270,7 +270,7 @@ Partial Public Class frmMain
                 Case "pcm"
                     frmPCM.LoadSafeDefaults()
                     If frmPCM.LoadPreset_XMLElement(xmlTarget) = False Then Return False
-                Case "wavpack"
+                Case "wv"
                     frmWavPack.LoadSafeDefaults()
                     If frmWavPack.LoadPreset_XMLElement(xmlTarget) = False Then Return False
             End Select

@@ -363,7 +363,7 @@ Partial Class frmMain
         Me.lvFiles.ShowItemToolTips = True
         Me.lvFiles.SmallImageList = Me.imglFileSmall
         Me.lvFiles.TabIndex = 0
-        Me.lvFiles.TileSize = New System.Drawing.Size(400, 70)
+        Me.lvFiles.TileSize = New System.Drawing.Size(400, 80)
         Me.lvFiles.UseCompatibleStateImageBehavior = False
         Me.lvFiles.View = System.Windows.Forms.View.Details
         Me.chFilename.Text = "File"
@@ -638,7 +638,7 @@ Partial Class frmMain
         Me.imglFilterLarge.ImageSize = New System.Drawing.Size(32, 32)
         Me.imglFilterLarge.TransparentColor = System.Drawing.Color.Transparent
         Me.imglThumbs.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
-        Me.imglThumbs.ImageSize = New System.Drawing.Size(64, 64)
+        Me.imglThumbs.ImageSize = New System.Drawing.Size(96, 72)
         Me.imglThumbs.TransparentColor = System.Drawing.Color.Transparent
         Me.imgl16.Images.Add("pngAddFile", New System.Drawing.Bitmap(16, 16))
         Me.imgl16.Images.Add("pngAddFolder", New System.Drawing.Bitmap(16, 16))
@@ -661,7 +661,7 @@ Partial Class frmMain
         Me.Controls.Add(Me.Panel3)
         Me.Controls.Add(Me.msForm)
         Me.MainMenuStrip = Me.msForm
-        Me.MinimumSize = New System.Drawing.Size(640, 420)
+        Me.MinimumSize = New System.Drawing.Size(816, 460)
         Me.Name = "frmMain"
         Me.Opacity = 0
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

@@ -63,6 +63,7 @@ Partial Class frmSimpleProgress
         '
         'frmSimpleProgress
         '
+        Me.CancelButton = Me.cmdCancel
         Me.ClientSize = New System.Drawing.Size(520, 312)
         Me.Controls.Add(Me.lblTask)
         Me.Controls.Add(Me.pbProgress)

@@ -93,7 +93,7 @@ Public Class frmSimpleProgress
         t.Done = True
         t.EncoderLog = enc.Log
         t.Successful = (enc.Proc.ExitCode = 0) And Not Cancelled
-        txtLog.AppendText(PadHeader(enc.Name) & vbCrLf & enc.ExeName & " " & enc.CommandString & vbCrLf & enc.Log & vbCrLf & vbCrLf)
+        txtLog.AppendText(PadHeader(enc.Name) & vbCrLf & If(enc.ScriptMode, "", enc.ExeName & " ") & enc.CommandString & vbCrLf & enc.Log & vbCrLf & vbCrLf)
         If Not t.Successful Then Failed = True
         TaskIndex += 1
         StartTask()

@@ -137,7 +137,7 @@ Partial Class frmVF
         '
         'cmdCrop
         '
-        Me.cmdCrop.Size = New System.Drawing.Size(85, 25)
+        Me.cmdCrop.Size = New System.Drawing.Size(80, 25)
         Me.cmdCrop.Text = "Crop"
         Me.cmdCrop.UseVisualStyleBackColor = True
         Me.cmdCrop.Name = "cmdCrop"
@@ -145,7 +145,7 @@ Partial Class frmVF
         '
         'cmdScale
         '
-        Me.cmdScale.Size = New System.Drawing.Size(85, 25)
+        Me.cmdScale.Size = New System.Drawing.Size(80, 25)
         Me.cmdScale.Text = "Scale"
         Me.cmdScale.UseVisualStyleBackColor = True
         Me.cmdScale.Name = "cmdScale"
@@ -153,7 +153,7 @@ Partial Class frmVF
         '
         'cmdDenoise3d
         '
-        Me.cmdDenoise3d.Size = New System.Drawing.Size(85, 25)
+        Me.cmdDenoise3d.Size = New System.Drawing.Size(80, 25)
         Me.cmdDenoise3d.Text = "Denoise 3D"
         Me.cmdDenoise3d.UseVisualStyleBackColor = True
         Me.cmdDenoise3d.Name = "cmdDenoise3d"
@@ -161,7 +161,7 @@ Partial Class frmVF
         '
         'cmdDint
         '
-        Me.cmdDint.Size = New System.Drawing.Size(85, 25)
+        Me.cmdDint.Size = New System.Drawing.Size(80, 25)
         Me.cmdDint.Text = "Dint"
         Me.cmdDint.UseVisualStyleBackColor = True
         Me.cmdDint.Name = "cmdDint"
@@ -169,7 +169,7 @@ Partial Class frmVF
         '
         'cmdFSPP
         '
-        Me.cmdFSPP.Size = New System.Drawing.Size(85, 25)
+        Me.cmdFSPP.Size = New System.Drawing.Size(80, 25)
         Me.cmdFSPP.Text = "FSPP"
         Me.cmdFSPP.UseVisualStyleBackColor = True
         Me.cmdFSPP.Name = "cmdFSPP"
@@ -177,7 +177,7 @@ Partial Class frmVF
         '
         'cmdKernDeint
         '
-        Me.cmdKernDeint.Size = New System.Drawing.Size(85, 25)
+        Me.cmdKernDeint.Size = New System.Drawing.Size(80, 25)
         Me.cmdKernDeint.Text = "KernDeint"
         Me.cmdKernDeint.UseVisualStyleBackColor = True
         Me.cmdKernDeint.Name = "cmdKernDeint"
@@ -185,7 +185,7 @@ Partial Class frmVF
         '
         'cmdNR
         '
-        Me.cmdNR.Size = New System.Drawing.Size(85, 25)
+        Me.cmdNR.Size = New System.Drawing.Size(80, 25)
         Me.cmdNR.Text = "Noise red."
         Me.cmdNR.UseVisualStyleBackColor = True
         Me.cmdNR.Name = "cmdNR"
@@ -193,7 +193,7 @@ Partial Class frmVF
         '
         'cmdOW
         '
-        Me.cmdOW.Size = New System.Drawing.Size(85, 25)
+        Me.cmdOW.Size = New System.Drawing.Size(80, 25)
         Me.cmdOW.Text = "OW"
         Me.cmdOW.UseVisualStyleBackColor = True
         Me.cmdOW.Name = "cmdOW"
@@ -201,7 +201,7 @@ Partial Class frmVF
         '
         'cmdPP
         '
-        Me.cmdPP.Size = New System.Drawing.Size(85, 25)
+        Me.cmdPP.Size = New System.Drawing.Size(80, 25)
         Me.cmdPP.Text = "Postprocess"
         Me.cmdPP.UseVisualStyleBackColor = True
         Me.cmdPP.Name = "cmdPP"
@@ -209,7 +209,7 @@ Partial Class frmVF
         '
         'cmdPixFormat
         '
-        Me.cmdPixFormat.Size = New System.Drawing.Size(85, 25)
+        Me.cmdPixFormat.Size = New System.Drawing.Size(80, 25)
         Me.cmdPixFormat.Text = "Pixel format"
         Me.cmdPixFormat.UseVisualStyleBackColor = True
         Me.cmdPixFormat.Name = "cmdPixFormat"
@@ -217,7 +217,7 @@ Partial Class frmVF
         '
         'cmdSPP
         '
-        Me.cmdSPP.Size = New System.Drawing.Size(85, 25)
+        Me.cmdSPP.Size = New System.Drawing.Size(80, 25)
         Me.cmdSPP.Text = "SPP"
         Me.cmdSPP.UseVisualStyleBackColor = True
         Me.cmdSPP.Name = "cmdSPP"
@@ -225,7 +225,7 @@ Partial Class frmVF
         '
         'cmdUSPP
         '
-        Me.cmdUSPP.Size = New System.Drawing.Size(85, 25)
+        Me.cmdUSPP.Size = New System.Drawing.Size(80, 25)
         Me.cmdUSPP.Text = "USPP"
         Me.cmdUSPP.UseVisualStyleBackColor = True
         Me.cmdUSPP.Name = "cmdUSPP"

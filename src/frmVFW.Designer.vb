@@ -19,7 +19,6 @@ Partial Class frmVFW
     Private Sub InitializeComponent()
         Me.lblPasses = New System.Windows.Forms.Label()
         Me.cmbPasses = New System.Windows.Forms.ComboBox()
-        Me.lblConfigure = New System.Windows.Forms.Label()
         Me.cmdConfigure = New System.Windows.Forms.Button()
         Me.cmdOK = New System.Windows.Forms.Button()
         Me.cmdCancel = New System.Windows.Forms.Button()
@@ -36,10 +35,6 @@ Partial Class frmVFW
         Me.cmbPasses.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbPasses.Size = New System.Drawing.Size(180, 23)
         Me.cmbPasses.Items.AddRange(New Object() {"1 pass", "2 passes"})
-        Me.lblConfigure.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.lblConfigure.AutoSize = True
-        Me.lblConfigure.Name = "lblConfigure"
-        Me.lblConfigure.Text = ""
         Me.cmdConfigure.Name = "cmdConfigure"
         Me.cmdConfigure.AutoSize = True
         Me.cmdConfigure.Text = "Configure codec..."
@@ -67,7 +62,6 @@ Partial Class frmVFW
         Me.pForm.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.pForm.Controls.Add(Me.lblPasses, 0, 0)
         Me.pForm.Controls.Add(Me.cmbPasses, 1, 0)
-        Me.pForm.Controls.Add(Me.lblConfigure, 0, 1)
         Me.pForm.Controls.Add(Me.cmdConfigure, 1, 1)
         Me.pForm.Controls.Add(Me.pButtons, 0, 2)
         Me.pForm.RowCount = 3
@@ -100,7 +94,6 @@ Partial Class frmVFW
 
     Friend WithEvents lblPasses As System.Windows.Forms.Label
     Friend WithEvents cmbPasses As System.Windows.Forms.ComboBox
-    Friend WithEvents lblConfigure As System.Windows.Forms.Label
     Friend WithEvents cmdConfigure As System.Windows.Forms.Button
     Friend WithEvents cmdOK As System.Windows.Forms.Button
     Friend WithEvents cmdCancel As System.Windows.Forms.Button

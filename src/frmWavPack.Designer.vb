@@ -42,7 +42,7 @@ Partial Class frmWavPack
         Me.pForm.ColumnCount = 2
         Me.pForm.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.pForm.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
-        Me.pForm.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pForm.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pForm.Name = "pForm"
         Me.pForm.Padding = New System.Windows.Forms.Padding(6)
         Me.pForm.RowCount = 3
@@ -113,9 +113,7 @@ Partial Class frmWavPack
         Me.AcceptButton = Me.cmdOK
         Me.CancelButton = Me.cmdCancel
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.AutoSize = True
-        Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
-        Me.ClientSize = New System.Drawing.Size(300, 100)
+        Me.ClientSize = New System.Drawing.Size(300, 112)
         Me.Controls.Add(Me.pForm)
         Me.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow

@@ -570,6 +570,7 @@ Public Module modClasses
 			m_ScriptMode = ScriptMode
 			m_stderrLine = ""
 			m_stdoutLine = ""
+			m_StatusLine = ""
 			m_Log = ""
 
 			' A fresh Process per run keeps the previous run's handlers off this one.

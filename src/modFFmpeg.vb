@@ -260,7 +260,7 @@ Public Module modFFmpeg
             ' The image2 muxer replaces %d with a running number, so BaseName "shot" gives
             ' shot1.jpg, shot2.jpg and so on. -vframes caps the count at Maximum, and -r sets how
             ' many frames are taken per second of source.
-            strCommand = "-ss " & StartPos & " -t " & getMillisFromString(StartPos, EndPos) & " -i " & Chr(34) & SourceFile & Chr(34) & " -y -f image2 -vframes " & Maximum.ToString("###0.#") & " -r " & FrameRate.ToString & " -s " & ImageSize & " -b 4000 " & Chr(34) & Path.Combine(OutputPath, BaseName) & "%d" & strExtension & Chr(34)
+            strCommand = "-ss " & StartPos & " -t " & (getMillisFromString(StartPos, EndPos) / 1000).ToString & " -i " & Chr(34) & SourceFile & Chr(34) & " -y -f image2 -vframes " & Maximum.ToString("###0.#") & " -r " & FrameRate.ToString & " -s " & ImageSize & " -b 4000 " & Chr(34) & Path.Combine(OutputPath, BaseName) & "%d" & strExtension & Chr(34)
             Call Execute(strCommand, False)
         End Sub
 

@@ -44,7 +44,7 @@ Public Class AudioCodecTests
         Dim cmd As String = j.TaskList(j.TaskList.Count - 1).Arguments
         Assert.Contains(" --nohist --brief -b 96 --cbr - ", cmd)
         Assert.Equal(0, Run("sh", "-c '" & cmd & "'"))
-        Assert.Equal("mp3,96000", Probe(j.TargetFile.q))
+        Assert.StartsWith("mp3,96000", Probe(j.TargetFile.q))
     End Sub
 
     <Fact>

@@ -18,7 +18,7 @@ Public Class ProgramWindowsTests
     <Fact>
     Public Sub PreferencesSurviveARestart()
         Program.Start()
-        Dim saved As String = File.ReadAllText(modMain.file_config_xml)
+        Dim saved As String = If(System.IO.File.Exists(modMain.file_config_xml), System.IO.File.ReadAllText(modMain.file_config_xml), Nothing)
         Try
             Dim temp As String = Path.Combine(TestFolder("options"), "temp")
             Forms.frmOptions.txtTempFolder.Text = temp
@@ -33,7 +33,7 @@ Public Class ProgramWindowsTests
             Assert.True(Forms.frmOptions.ShowAllCodecs)
             Assert.Equal("/srv/watch", Forms.frmOptions.lvWatchFolders.Items(0).Text)
         Finally
-            File.WriteAllText(modMain.file_config_xml, saved)
+            If saved Is Nothing Then System.IO.File.Delete(modMain.file_config_xml) Else System.IO.File.WriteAllText(modMain.file_config_xml, saved)
             Forms.frmOptions = Nothing
             Forms.frmOptions.LoadConfigFile()
         End Try
@@ -57,7 +57,7 @@ Public Class ProgramWindowsTests
         Dim root As String = TestFolder("index")
         Directory.CreateDirectory(Path.Combine(root, "Season1"))
         Dim clip As String = Path.Combine(root, "Season1", "a.avi")
-        File.Copy(Program.Clip("index.avi"), clip)
+        System.IO.File.Copy(Program.Clip("index.avi"), clip)
         Program.Main.lvFiles.Items.Clear()
 
         Forms.frmIndex.AddFiles(New List(Of FileToAdd) From {New FileToAdd(clip, root)})
@@ -71,12 +71,12 @@ Public Class ProgramWindowsTests
         Program.Main.lvFiles.Items.Clear()
     End Sub
 
-    Private Shared Function RunTool(ByVal ParamArray tasks As Task()) As Job
+    Private Shared Function RunTool(ByVal closeAfterMillis As Integer, ByVal ParamArray tasks As Task()) As Job
         Program.Start()
         Dim j As New Job(Program.Clip("tool.avi"))
         j.TaskList.Clear()
         j.TaskList.AddRange(tasks)
-        Dim limit As New Timer With {.Interval = 60000}
+        Dim limit As New Timer With {.Interval = closeAfterMillis}
         AddHandler limit.Tick, Sub() Forms.frmSimpleProgress.Close()
         limit.Start()
         Forms.frmSimpleProgress.RunTool(j, "rebuild")
@@ -87,15 +87,15 @@ Public Class ProgramWindowsTests
     <Fact>
     Public Sub ToolRunsEveryTaskOfTheJob()
         Dim target As String = Path.Combine(TestFolder("tool"), "out.mkv")
-        Dim j As Job = RunTool(New Task("ffmpeg", "-i """ & Program.Clip("tool.avi") & """ -c copy -y """ & target & """", False, ""),
+        Dim j As Job = RunTool(60000, New Task("ffmpeg", "-i """ & Program.Clip("tool.avi") & """ -c copy -y """ & target & """", False, ""),
                                New Task("ffmpeg", "-i """ & target & """ -c copy -y """ & target & ".mp4""", False, ""))
         Assert.True(j.TaskList.TrueForAll(Function(t) t.Done AndAlso t.Successful))
-        Assert.True(File.Exists(target & ".mp4"))
+        Assert.True(System.IO.File.Exists(target & ".mp4"))
     End Sub
 
     <Fact>
     Public Sub AFailedTaskStopsTheToolRun()
-        Dim j As Job = RunTool(New Task("ffmpeg", "-i /nonexistent.avi -y /tmp/x.mkv", False, ""),
+        Dim j As Job = RunTool(3000, New Task("ffmpeg", "-i /nonexistent.avi -y /tmp/x.mkv", False, ""),
                                New Task("ffmpeg", "-version", False, ""))
         Assert.True(j.TaskList(0).Done)
         Assert.False(j.TaskList(0).Successful)
@@ -126,6 +126,8 @@ Public Class ProgramWindowsTests
         Forms.frmAddZoneX264.cmdOK.PerformClick()
         Forms.frmAddZoneX264.Close()
         Assert.Equal("10,10,b=1.50", Forms.frmLibx264.txtZones.Text)
+        Forms.frmLibx264.txtZones.Text = ""
+        Forms.frmLibxvid.txtZones.Text = ""
     End Sub
 
     <Fact>

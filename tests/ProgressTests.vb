@@ -13,6 +13,13 @@ Public Class ProgressTests
         Dim j As New Job(clip)
         modMain.JobList = New List(Of Job) From {j}
 
+        ' The main window comes back at the end; its start-up already ran in Program.Start.
+        Program.Main.Show()
+        Program.Main.tmrLoad.Stop()
+        ' The job logs close as soon as they show.
+        Dim closeLog As New Timer With {.Interval = 200, .Enabled = True}
+        AddHandler closeLog.Tick, Sub() If Global.FFCoder.My.MyProject.Forms.frmLog.Visible Then Global.FFCoder.My.MyProject.Forms.frmLog.Close()
+
         Dim frm = Global.FFCoder.My.MyProject.Forms.frmProgress
         frm.Show()
         Dim limit As DateTime = Now.AddMinutes(2)
@@ -21,6 +28,7 @@ Public Class ProgressTests
             If stopAfterStart AndAlso j.JobStatus = "encoding" AndAlso j.EncodingProgress > 0 Then frm.cmdStop.PerformClick()
             Threading.Thread.Sleep(20)
         Loop
+        closeLog.Dispose()
         Assert.False(modMain.BatchEncodingIsInProgress)
         Assert.False(frm.Visible)
         Return j
@@ -32,7 +40,7 @@ Public Class ProgressTests
         Assert.True(j.Done)
         Assert.Equal("done", j.JobStatus)
         Assert.True(j.TaskList.TrueForAll(Function(t) t.Done AndAlso t.Successful))
-        Assert.True(File.Exists(j.TargetFile.q))
+        Assert.True(System.IO.File.Exists(j.TargetFile.q))
         Assert.True(New FileInfo(j.TargetFile.q).Length > 0)
     End Sub
 
@@ -42,6 +50,7 @@ Public Class ProgressTests
         Assert.False(j.Done)
         Assert.Equal("stopped", j.JobStatus)
         Assert.False(j.TaskList(0).Successful)
+        Assert.DoesNotContain("muxing overhead", j.TaskList(0).EncoderLog)
     End Sub
 
 End Class

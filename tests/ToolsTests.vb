@@ -9,9 +9,10 @@ Public Class ToolsTests
         Assert.True(m.MediaInfo_Available)
         Assert.Equal(1, m.Video.Count)
         Assert.Equal(1, m.Audio.Count)
-        ' "Format profile" comes from MediaInfo only, "Pixel format" from ffmpeg only.
-        Assert.Equal("Simple@L1", m.Video(0).GetProperty("Format profile"))
-        Assert.Equal("yuv420p", m.Video(0).GetProperty("Pixel format"))
+        ' The MP3 stream's "Format profile" comes from MediaInfo, its "Sampling rate" from ffmpeg,
+        ' which runs first (MediaInfo writes "44.1 kHz").
+        Assert.Equal("Layer 3", m.Audio(0).GetProperty("Format profile"))
+        Assert.Equal("44100 Hz", m.Audio(0).GetProperty("Sampling rate"))
         Assert.Equal("Audio Video Interleave", m.General.GetProperty("Format/Info"))
     End Sub
 

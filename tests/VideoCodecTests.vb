@@ -9,11 +9,11 @@ Public Class VideoCodecTests
         End Get
     End Property
 
-    Private Shared Function NewJob(ByVal codec As String) As Job
+    Private Shared Function NewJob(ByVal codec As String, Optional ByVal format As String = "avi") As Job
         Program.Start()
         Program.Main.LoadSafeDefaults()
         Program.Main.SelectEncoder("ffmpeg")
-        Program.Main.select_FileFormat("avi")
+        Program.Main.select_FileFormat(format)
         Program.Main.select_VideoCodec(codec)
         Program.Main.TargetSizeEnabled = False
         Dim j As New Job(Program.Clip("vcodec.avi"))
@@ -111,8 +111,9 @@ Public Class VideoCodecTests
 
     <Fact>
     Public Sub TargetSizeInAutoModeTurnsVP8IntoTwoPassesAtTheComputedBitrate()
-        Dim j As Job = NewJob("vp8")
+        Dim j As Job = NewJob("vp8", "webm")
         Program.Main.SelectEncoder("auto")
+        Program.Main.select_VideoCodec("copy")
         Program.Main.select_VideoCodec("vp8")
         Program.Main.TargetSizeEnabled = True
         Try
