@@ -5,8 +5,10 @@ set -e
 cd "$(dirname "$0")/.."
 dotnet build -nologo -v q tests/FFCoder.Tests.vbproj
 out=tests/bin/Debug/net48
-ln -sfn "$PWD/stubs/tools" "$out/bin"
+rm -rf "$out/bin" && cp -r stubs/tools "$out/bin"
+export PATH="$PWD/$out/bin:$PATH"
 export MONO_IOMAP=all
+export TMPDIR=$(mktemp -d)
 set +e
 xvfb-run -a -s "-screen 0 1280x1024x24" mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe \
     "$out/FFCoder.Tests.dll" -parallel none -noshadow 2>&1 | tee /tmp/ffcoder-tests.log
