@@ -2,6 +2,7 @@ Imports FFCoder
 Imports System.Xml
 
 Public Class FilterDialogsTests
+    Implements IDisposable
 
     Private Shared ReadOnly Property Forms As Global.FFCoder.My.MyProject.MyForms
         Get
@@ -16,6 +17,14 @@ Public Class FilterDialogsTests
         Forms.frmAF.LoadSafeDefaults()
         Return New Job(Program.Clip("filters.avi"))
     End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Forms.frmVF.LoadSafeDefaults()
+        Forms.frmAF.LoadSafeDefaults()
+        Forms.frmSubRender.LoadSafeDefaults()
+        Forms.frmSubEmbed.LoadSafeDefaults()
+        Forms.frmAvisynth.lvFilters.Items.Clear()
+    End Sub
 
     <Fact>
     Public Sub VideoFiltersCropFitScaleAndChainTheFilterDialogsText()

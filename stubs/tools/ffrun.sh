@@ -5,7 +5,7 @@
 ffrun() {
 	ffrun_awk=$1; shift
 	ffrun_rc=$(mktemp)
-	{ ffmpeg -hide_banner -nostats -y "$@" -progress pipe:1; echo $? >"$ffrun_rc"; } | awk -F= "$ffrun_awk"
+	{ ffmpeg -hide_banner -nostats -progress pipe:1 -y "$@"; echo $? >"$ffrun_rc"; } | awk -F= "$ffrun_awk"
 	read ffrun_status <"$ffrun_rc"; rm -f "$ffrun_rc"
 	return "$ffrun_status"
 }
