@@ -115,7 +115,7 @@ Partial Class frmAddZoneX264
         Me.MinimizeBox = False
         Me.Name = "frmAddZoneX264"
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Add Zone (x264)"
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -96,7 +96,7 @@ Partial Class frmAddZoneXVID
         Me.MinimizeBox = False
         Me.Name = "frmAddZoneXVID"
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Add Zone (Xvid)"
         Me.ResumeLayout(False)
         Me.PerformLayout()
