@@ -161,7 +161,7 @@ Partial Class frmCropAndPad
         Me.AcceptButton = Me.cmdOK
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.CancelButton = Me.cmdOK
-        Me.ClientSize = New System.Drawing.Size(192, 145)
+        Me.ClientSize = New System.Drawing.Size(192, 196)
         Me.Controls.Add(Me.cmdOK)
         Me.Controls.Add(Me.TableLayoutPanel1)
         Me.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

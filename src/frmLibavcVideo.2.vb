@@ -551,7 +551,7 @@ Partial Public Class frmLibavcVideo
         End If
         s &= ":vstrict=" & numVStrict.Value.ToString
         If Aspect <> "" Then s &= ":aspect=" & Aspect
-        If txtRC_equation.Text.Trim <> "" Then o.Add("rc_eq=" & txtRC_equation.Text.Trim)
+        If txtRC_equation.Text.Trim <> "" Then o.Add("rc_eq=""" & txtRC_equation.Text.Trim & """")
         s &= ":vratetol=" & numBitrateTolerance.Value.ToString
         If numMaxrate.Value > 0 Then s &= ":vrc_maxrate=" & numMaxrate.Value.ToString
         If numMinrate.Value > 0 Then s &= ":vrc_minrate=" & numMinrate.Value.ToString

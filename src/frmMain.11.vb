@@ -110,7 +110,7 @@ Partial Public Class frmMain
             strInputDecoderUsed = "wavi"
         Else
             'no avisynth, no frameserver, just use ffmpeg, avconv, avplay
-            strInputDecoder &= FFmpegOptions_Decode_Audio_to_Pipe(j, True)
+            strInputDecoder &= FFmpegOptions_Decode_Audio_to_Pipe(j, False)
             strInputDecoder &= " |"
             strInputDecoderUsed = "ffmpeg"
         End If
@@ -118,9 +118,8 @@ Partial Public Class frmMain
         'create commandline 
         Dim strCmdLine As String = strInputDecoder
         strCmdLine &= """" & OggEncoder.ExePath & """"
-        ' Only the ffmpeg branch gets --raw, so oggenc reads headerless samples from it; wavi
-        ' output is read with its WAV header.
-        If strInputDecoderUsed = "ffmpeg" Then strCmdLine &= " --quiet --raw"
+        ' Both decoders send a WAV header, from which oggenc takes the channels and the rate.
+        If strInputDecoderUsed = "ffmpeg" Then strCmdLine &= " --quiet"
         strCmdLine &= frmLibvorbis.OggEncOptions
         strCmdLine &= " --output" & strTargetOpt
         ' "-" reads stdin and must follow --output, which takes the target as its value.
@@ -146,8 +145,8 @@ Partial Public Class frmMain
 
         'use oggenc to encode incoming pipe
         strCmdLine &= """" & OggEncoder.ExePath & """"
-        ' The dump pipe always comes from ffmpeg, so --raw is always set here.
-        strCmdLine &= " --quiet --raw"
+        ' The dump pipe sends a WAV header, from which oggenc takes the channels and the rate.
+        strCmdLine &= " --quiet"
         ' Fixed quality, independent of frmLibvorbis settings.
         strCmdLine &= " --quality 5.0"
         strCmdLine &= " --output" & strTargetOpt

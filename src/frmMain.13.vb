@@ -551,7 +551,7 @@ Partial Public Class frmMain
             End If
 
             'cmsFileAudioTrack
-            If SelectedJob.SourceFile.Audio.Count > 1 And Not SelectedJob.IsAVS Then
+            If SelectedJob.SourceFile.Audio.Count > 0 And Not SelectedJob.IsAVS Then
 
                 miAudioTrack.Visible = True
                 miAudioTrack.DropDownItems.Clear()
@@ -609,7 +609,7 @@ Partial Public Class frmMain
 
                 miSubtitleTrack.DropDownItems.Add("Load Subtitle File...", Nothing, AddressOf LoadSubFile)
 
-                If miSubtitleTrack.DropDownItems.Count < 2 Then miSubtitleTrack.Visible = False
+                If miSubtitleTrack.DropDownItems.Count < 1 Then miSubtitleTrack.Visible = False
 
             Else
                 miSubtitleTrack.Visible = False

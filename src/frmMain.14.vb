@@ -151,9 +151,8 @@ Partial Public Class frmMain
                     sArguments = ""
                     sArguments &= " --output """ & dlgSaveFile.FileName & """"
                     sArguments &= " --no-audio"
-                    ' mkvmerge selects tracks by ID, while the ffmpeg case maps by StreamIndex.
-                    ' The two numberings are not interchangeable.
-                    sArguments &= " --video-tracks " & StreamInfo.ID.ToString
+                    ' mkvmerge numbers the tracks of a file from 0 in their order, as StreamIndex does.
+                    sArguments &= " --video-tracks " & StreamInfo.StreamIndex.ToString
                     sArguments &= " """ & SelectedJob.SourceFile.q & """"
                     SelectedJob.TaskList.Add(New Task("mkvmerge", sArguments, False, sTitle))
             End Select

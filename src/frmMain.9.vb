@@ -320,7 +320,7 @@ Partial Public Class frmMain
 
                 ' These codecs get only the codec name and no extra options.
                 Case "flac",
-                      "alac", "sonicls"
+                      "alac", "sonicls", "libvorbis"
 
                     s &= " -acodec " & modMain.SelectedAudioCodec
 

@@ -40,7 +40,7 @@ Partial Class frmSPP
         '
         Me.cmbMode.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbMode.FormattingEnabled = True
-        Me.cmbMode.Items.AddRange(New Object() {"Soft Thresholding", "Hard Thresholding"})
+        Me.cmbMode.Items.AddRange(New Object() {"Hard Thresholding", "Soft Thresholding"})
         Me.cmbMode.Location = New System.Drawing.Point(67, 61)
         Me.cmbMode.Margin = New System.Windows.Forms.Padding(3, 3, 8, 3)
         Me.cmbMode.Name = "cmbMode"

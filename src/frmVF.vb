@@ -124,13 +124,13 @@ Public Class frmVF
         cmb.SelectedItem = value
     End Sub
 
-    Private ReadOnly Property AspectUsed() As Boolean
+    Friend ReadOnly Property AspectUsed() As Boolean
         Get
             Return AspectPreset <> "source" AndAlso DAR <> ""
         End Get
     End Property
 
-    Private ReadOnly Property FPSUsed() As Boolean
+    Friend ReadOnly Property FPSUsed() As Boolean
         Get
             Return FPSPreset <> "source" AndAlso FrameRateAsString <> ""
         End Get
@@ -216,7 +216,18 @@ Public Class frmVF
         Dim s As String = ""
         If parts.Count > 0 Then s &= " --vf " & String.Join("/", parts.ToArray)
         If FPSUsed Then s &= " --fps " & FrameRateAsString
-        Return s
+        Return s & X264SAR(j)
+    End Function
+
+    ''' <summary>
+    ''' Returns the x264 sample aspect ratio that gives the chosen display aspect ratio at the
+    ''' frame size stored in the job.
+    ''' </summary>
+    Friend Function X264SAR(ByRef j As Job) As String
+        If Not AspectUsed OrElse j.VideoWidth <= 0 OrElse j.VideoHeight <= 0 Then Return ""
+        Dim p() As String = DAR.Split(New Char() {":"c, "/"c})
+        Dim den As Double = If(p.Length > 1, Val(p(1)), 1)
+        Return " --sar " & CLng(Val(p(0)) * 1000 * j.VideoHeight) & ":" & CLng(den * 1000 * j.VideoWidth)
     End Function
 
     Public Function FF2TheoraOptions(ByRef j As Job) As String

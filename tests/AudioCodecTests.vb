@@ -27,8 +27,8 @@ Public Class AudioCodecTests
         Return p.ExitCode
     End Function
 
-    Private Shared Function Probe(ByVal file As String) As String
-        Dim p = Process.Start(New ProcessStartInfo("ffprobe", "-v error -select_streams a -show_entries stream=codec_name,bit_rate -of csv=p=0 """ & file & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+    Private Shared Function Probe(ByVal file As String, Optional ByVal entries As String = "codec_name,bit_rate") As String
+        Dim p = Process.Start(New ProcessStartInfo("ffprobe", "-v error -select_streams a -show_entries stream=" & entries & " -of csv=p=0 """ & file & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim s As String = p.StandardOutput.ReadToEnd.Trim
         p.WaitForExit()
         Return s
@@ -62,6 +62,9 @@ Public Class AudioCodecTests
         Assert.Equal(0, Run("ffmpeg", "-v error -y -i """ & j.SourceFile.q & """ -vn" & args & " """ & j.TargetFile.q & """"))
         Assert.Equal("ac3,192000", Probe(j.TargetFile.q))
         Assert.Equal(":acodec=ac3:abitrate=192", ":acodec=ac3" & Forms.frmLibavcAudio.MEncoderOptions)
+
+        Program.Main.select_AudioCodec("libvorbis")
+        Assert.StartsWith(" -acodec libvorbis", Program.Main.FFmpegOptions_Audio(j, 1))
     End Sub
 
     <Fact>
@@ -74,13 +77,14 @@ Public Class AudioCodecTests
         Assert.StartsWith("musepack", Probe(j.TargetFile.q))
 
         j = NewJob("ogg", "libvorbis", "oggenc")
+        j = New Job(Program.Clip("acodec-mono.avi")) With {.TargetFile = j.TargetFile}
         Forms.frmLibvorbis.optBitrate.Checked = True
         Forms.frmLibvorbis.numBitrate.Value = 96
         Program.Main.OggEnc_AddTasks(j, j.TargetFile)
         cmd = j.TaskList(j.TaskList.Count - 1).Arguments
-        Assert.Contains(" --quiet --raw --bitrate 96 --output ", cmd)
+        Assert.Contains(" --quiet --bitrate 96 --output ", cmd)
         Assert.Equal(0, Run("sh", "-c '" & cmd.Replace(" 2>nul", "") & "'"))
-        Assert.Equal("vorbis,96000", Probe(j.TargetFile.q))
+        Assert.Equal("vorbis,44100,1,96000", Probe(j.TargetFile.q, "codec_name,sample_rate,channels,bit_rate"))
     End Sub
 
     <Fact>

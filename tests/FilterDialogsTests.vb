@@ -47,6 +47,15 @@ Public Class FilterDialogsTests
     End Sub
 
     <Fact>
+    Public Sub X264ReadsThePipeAtTheFiltersFrameRateAndAspect()
+        Dim j As Job = NewJob()
+        Forms.frmVF.AspectPreset = "16:9"
+        Forms.frmVF.FPSPreset = "15"
+        Dim cmd As String = Program.Main.X264Options(j, New MediaFile(Path.Combine(Path.GetTempPath(), "x.mkv"), False), 0)
+        Assert.EndsWith(" --input-res 320x240 --fps 15 --sar 3840000:2880000", cmd)
+    End Sub
+
+    <Fact>
     Public Sub SourcePresetsAddNothingAndKeepTheSourceSizeForThePipe()
         Dim j As Job = NewJob()
         Assert.Equal("", Forms.frmVF.FFmpegOptions(j))

@@ -41,7 +41,8 @@ Public Class MainWindowTests
             Assert.True(main.miInputFramerate.Available)
             Assert.True(main.miProperties.Available)
             Assert.True(main.miRepair.Enabled)
-            Assert.False(main.miAudioTrack.Available)
+            Assert.True(main.miAudioTrack.Available)
+            Assert.True(main.miSubtitleTrack.Available)
             Assert.False(main.cmsFile.Items("miAddFile").Available)
 
             main.SelectedJob = Nothing

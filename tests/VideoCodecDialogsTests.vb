@@ -85,13 +85,18 @@ Public Class VideoCodecDialogsTests
 
     <Fact>
     Public Sub MEncoderOptionsCarryTheSameSettings()
-        NewJob("libx264", "menc.avi")
+        Dim j As Job = NewJob("mpeg4", "menc.avi")
         Forms.frmLibx264.EncodingMode = "2pass"
         Forms.frmLibx264.numBitrate.Value = 500
         Assert.StartsWith(" -x264encopts bitrate=500:profile=high:pass=2:threads=", Forms.frmLibx264.MEncOptions(2))
         Forms.frmLibavcVideo.EncodingMode = "bitrate"
         Forms.frmLibavcVideo.numBitrate.Value = 700
         Assert.StartsWith(":vbitrate=700:vstrict=", Forms.frmLibavcVideo.MEncOptions(Nothing, 1))
+        Program.Main.SelectEncoder("mencoder")
+        Program.Main.select_VideoCodec("mpeg4")
+        IO.File.WriteAllText(j.TargetFile.q & ".cmd", Program.Main.MEncOptions(j, j.TargetFile, 1))
+        Process.Start(New ProcessStartInfo("cmd", "/c """ & j.TargetFile.q & ".cmd""") With {.UseShellExecute = False}).WaitForExit()
+        Assert.StartsWith("mpeg4,", Encode(j))
     End Sub
 
     <Fact>
