@@ -11,10 +11,10 @@ export MONO_IOMAP=all
 export TMPDIR=$(mktemp -d)
 set +e
 xvfb-run -a -s "-screen 0 1280x1024x24" mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe \
-    "$out/FFCoder.Tests.dll" -parallel none -noshadow 2>&1 | tee /tmp/ffcoder-tests.log
+    "$out/FFCoder.Tests.dll" -parallel none -noshadow 2>&1 | tee "$TMPDIR/tests.log"
 rc=${PIPESTATUS[0]}
 set -e
-line=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+" /tmp/ffcoder-tests.log | tail -1)
+line=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+" "$TMPDIR/tests.log" | tail -1)
 total=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/')
 errors=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
 failed=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/')
