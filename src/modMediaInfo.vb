@@ -308,8 +308,9 @@ Public Module modMediaInfo
                     value = matches(0).ToString : value = exp.Replace(value, "$1").Trim : stream.Properties.Add("Format", value.Trim)
                 End If
                 ' Example: "Duration: 00:01:30.50, start: 0.000000, bitrate: 1200 kb/s" gives
-                ' Duration "00:01:30.50" and Overall bit rate "1200 Kbps".
-                exp = New Regex("Duration: ([0-9:.]*), start: ([0-9:.]*), bitrate: ([0-9:.]*)") : matches = exp.Matches(OutputText)
+                ' Duration "00:01:30.50" and Overall bit rate "1200 Kbps". The start part is
+                ' optional: a WAV gives "Duration: 00:00:02.00, bitrate: 705 kb/s".
+                exp = New Regex("Duration: ([0-9:.]*), (?:start: ([0-9:.]*), )?bitrate: ([0-9:.]*)") : matches = exp.Matches(OutputText)
                 If matches.Count > 0 Then
                     value = matches(0).ToString : value = exp.Replace(value, "$1").Trim : stream.Properties.Add("Duration", value.Trim)
                     value = matches(0).ToString : value = exp.Replace(value, "$3").Trim
@@ -1065,7 +1066,8 @@ Public Module modMediaInfo
 
         ''' <summary>
         ''' Accepts "hh:mm:ss" text or MediaInfo's unit form. Example: "1mn 30s" gives 60000 + 30000
-        ''' = 90000. "ms" must be tested before "s" because it contains an "s".
+        ''' = 90000; "1 min 30 s" reads the same. "ms" must be tested before "s" because it contains
+        ''' an "s".
         ''' </summary>
         Public ReadOnly Property DurationMillis() As Long
             Get
@@ -1077,7 +1079,7 @@ Public Module modMediaInfo
                         Else
 
                             Dim AdditionalValue As Long = 0
-                            Dim sValue() As String = Split(textValue, " ")
+                            Dim sValue() As String = Split(Regex.Replace(textValue, "([0-9]) ", "$1").Replace("min", "mn"), " ")
                             For Each s As String In sValue
                                 If s.Contains("ms") Then
                                     AdditionalValue = AdditionalValue + CLng(Trim(s.Replace("ms", "")))
