@@ -350,9 +350,10 @@ Public Module modMediaInfo
                             stream.StreamTypeIndex = videoIndex
 
                             ' Example: "Video: mpeg4, yuv420p, 640x480" gives Codec ID "mpeg4" and
-                            ' Pixel format "yuv420p". The character class excludes "(", so a codec
-                            ' written as "h264 (High)" matches neither property.
-                            exp = New Regex("^.*Video:([ A-Za-z0-9]+),([ A-Za-z0-9]+),") : matches = exp.Matches(rowText)
+                            ' Pixel format "yuv420p". What stands in brackets after the codec or the
+                            ' pixel format is passed over, so "Video: h264 (High) (avc1 / 0x31637661),
+                            ' yuv420p(progressive)" gives "h264" and "yuv420p".
+                            exp = New Regex("^.*Video:([ A-Za-z0-9]+)[^,]*,([ A-Za-z0-9]+)") : matches = exp.Matches(rowText)
                             If matches.Count > 0 Then value = matches(0).ToString : value = exp.Replace(value, "$1").Trim : stream.Properties.Add("Codec ID", value.Trim)
                             If matches.Count > 0 Then value = matches(0).ToString : value = exp.Replace(value, "$2").Trim : stream.Properties.Add("Pixel format", value.Trim)
 
@@ -1334,6 +1335,10 @@ Public Module modMediaInfo
                     Select Case s
                         Case "rawvideo" : Return "RAW"
                         Case "dvvideo" : Return "DV"
+                        Case "h264" : Return "MPEG4-AVC"
+                        Case "mpeg4", "msmpeg4v1", "msmpeg4v2", "msmpeg4" : Return "MPEG4-ASP"
+                        Case "rv10", "rv20", "rv30", "rv40" : Return "RV"
+                        Case "mpeg1video", "mpeg2video" : Return "MPEG"
                         Case Else : Return s.ToUpper
                     End Select
                 End If
