@@ -32,4 +32,25 @@ Public Class ToolsTests
         Assert.True(New FileInfo(target).Length > 0)
     End Sub
 
+    <Fact>
+    Public Sub WavIsReadWithItsDurationThoughFFmpegPrintsNoStart()
+        Program.Start()
+        Dim m As New modMediaInfo.MediaFile(Program.Clip("tone.wav", "-f lavfi -i sine=duration=2"))
+        ' ffmpeg's "Duration: 00:00:02.00, bitrate: 705 kb/s" has no start part; MediaInfo gives
+        ' the audio stream "2 s 0 ms".
+        Assert.Equal("00:00:02.00", m.General.GetProperty("Duration"))
+        Assert.Equal(2000, m.General.DurationMillis)
+        Assert.Equal(2000, m.Audio(0).DurationMillis)
+    End Sub
+
+    <Fact>
+    Public Sub VideoStreamNamesItsCodecAndTakesMediaInfosFields()
+        Program.Start()
+        Dim m As New modMediaInfo.MediaFile(Program.Clip("h264.mp4", "-f lavfi -i testsrc=duration=1:size=320x240:rate=25 -c:v libx264 -pix_fmt yuv420p"))
+        ' ffmpeg prints "Video: h264 (High) (avc1 / 0x31637661), yuv420p(progressive), ...".
+        Assert.Equal("h264", m.Video(0).CodecID)
+        Assert.Equal("AVC", m.Video(0).GetProperty("Format"))
+        Assert.StartsWith("MPEG4-AVC, yuv420p", m.Video(0).Description)
+    End Sub
+
 End Class
