@@ -706,13 +706,16 @@ Public Module modMediaInfo
             Else
                 For Each stream1 In m_AllStreams
                     For Each stream2 In Me.AllStreams
-                        ' A stream matches on all three values. StreamTypeIndex is unique within a
+                        ' A stream matches on type and StreamTypeIndex, which is unique within a
                         ' type, so each incoming stream merges into at most one existing stream.
-                        ' If FormatID differs, its keys are dropped.
-                        If stream2.StreamType.Equals(stream1.StreamType) And stream2.StreamTypeIndex = stream1.StreamTypeIndex And stream2.FormatID = stream1.FormatID Then
+                        ' If FormatID differs, its keys are dropped, except MPlayer's stream ids:
+                        ' MPlayer names a format by its tag (e.g. "85"), or not at all after the
+                        ' first stream of a kind.
+                        If stream2.StreamType.Equals(stream1.StreamType) And stream2.StreamTypeIndex = stream1.StreamTypeIndex Then
+                            Dim sameFormat As Boolean = stream2.FormatID = stream1.FormatID
                             dict = stream1.Properties
                             For Each key In dict.Keys
-                                If Not stream2.Properties.ContainsKey(key) Then stream2.Properties.Add(key, dict(key))
+                                If Not stream2.Properties.ContainsKey(key) And (sameFormat Or key.StartsWith("MPlayer -")) Then stream2.Properties.Add(key, dict(key))
                             Next
                         End If
                     Next
