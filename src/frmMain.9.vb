@@ -246,6 +246,8 @@ Partial Public Class frmMain
         Options &= """" & modMain.FFmpegEncoder.ExePath & """"
         Options &= FFmpegOptions_Source(j)
         Options &= " -i" & inFile
+        ' A separate audio file is input 1, which FFmpegOptions_Audio maps.
+        If j.SelectedAudioFile IsNot Nothing Then Options &= " -i """ & j.SelectedAudioFile.q & """"
         Options &= FFmpegOptions_Format(j)
         Options &= " -copyinkf"
         Options &= FFmpegOptions_Video(j, PassNumber)
@@ -465,6 +467,8 @@ Partial Public Class frmMain
         Dim s As String = ""
 
         Dim inFile As String = """" & j.InputFile.q & """"
+        ' A separate audio file takes the place of the source's own audio.
+        If j.SelectedAudioFile IsNot Nothing Then inFile = """" & j.SelectedAudioFile.q & """"
 
         s &= """" & modMain.FFmpegEncoder.ExePath & """"
         s &= FFmpegOptions_Source(j)
@@ -479,9 +483,10 @@ Partial Public Class frmMain
 
         End If
 
-        ' A map is added only when there is more than one audio stream, and then
-        ' SelectedAudioStream must be set. With a single stream, ffmpeg picks it itself.
-        If j.InputFile.Audio.Count > 1 Then
+        ' A map is added only when the source has more than one audio stream and none of them is
+        ' replaced by an audio file, and then SelectedAudioStream must be set. With a single
+        ' stream, ffmpeg picks it itself.
+        If j.InputFile.Audio.Count > 1 And j.SelectedAudioFile Is Nothing Then
             s &= " -map 0:" & j.SelectedAudioStream.StreamIndex.ToString
         End If
 
