@@ -690,10 +690,10 @@ Partial Public Class frmMain
             ' Raw yuv420p from the pipe carries no header, so x264 must be told the frame size and
             ' rate here.
             strOptions &= " --input-res " & j.VideoWidth.ToString & "x" & j.VideoHeight.ToString
-            Dim tmpFPS As String = If(frmVF.FPSUsed, frmVF.FrameRateAsString, j.InputFile.Video(0).FrameRate.ToString)
+            Dim tmpFPS As String = If(frmVF.FPSUsed, frmVF.FrameRateAsString, If(j.ForcedInputFPS <> 0, j.ForcedInputFPS.ToString, j.InputFile.Video(0).FrameRate.ToString))
             ' The rate string is matched by substring, so e.g. "23.976" becomes the exact fraction
             ' 24000/1001. Other rates are passed as printed. The rate is the video filter's, else the
-            ' first video stream's, not the selected one's.
+            ' forced input rate, else the first video stream's, not the selected one's.
             If tmpFPS.Contains("23.9") Then
                 strOptions &= " --fps 24000/1001"
             ElseIf tmpFPS.Contains("29.9") Then
