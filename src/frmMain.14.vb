@@ -39,17 +39,17 @@ Partial Public Class frmMain
         ' audio ones. The cases below pick the 1-based filter entry, so they must follow the order
         ' of the filter list above.
         Select Case SelectedJob.SourceFile.AllStreams(StreamInfo.StreamIndex).FormatID
-            Case "ac3"
+            Case "AC3"
                 dlgSaveFile.FilterIndex = 2
-            Case "mp2"
+            Case "MP2"
                 dlgSaveFile.FilterIndex = 3
-            Case "mp3"
+            Case "MP3"
                 dlgSaveFile.FilterIndex = 4
-            Case "aac"
+            Case "AAC"
                 dlgSaveFile.FilterIndex = 5
-            Case "vorbis"
+            Case "VORBIS"
                 dlgSaveFile.FilterIndex = 6
-            Case "wma"
+            Case "WMA"
                 dlgSaveFile.FilterIndex = 7
             Case Else
                 ' Any codec not listed above defaults to the MP3 re-encode entry, because a stream
