@@ -364,12 +364,14 @@ Partial Public Class frmMain
             MsgLog &= ControlChars.NewLine & ControlChars.NewLine
         Next
 
+        ' LoadSession clears MsgLog, so the import log is kept aside for the window below.
+        Dim importLog As String = MsgLog
         LoadSession()
 
         Me.Cursor = Cursors.Default
 
         If Not blnThereWereErrors Then
-            frmStatusLog.ShowLog(MsgLog)
+            frmStatusLog.ShowLog(importLog)
         Else
             MsgBox("All presets were imported successfully")
         End If
