@@ -236,12 +236,12 @@ Partial Public Class frmMain
         strOptions &= strSource
 
 
-        ' -map always addresses input 0. That is the separate audio file when one is set and the
-        ' source file otherwise. Avisynth input has its audio fixed at stream 1.
+        ' -map always addresses input 0, the source file. A separate audio file has no stream
+        ' chosen, and ffmpeg takes its audio. Avisynth input has its audio fixed at stream 1.
         Dim isAvisynth As Boolean = j.UseAVS Or j.IsAVS
         If isAvisynth Then
             strOptions &= " -map 0:1"
-        Else
+        ElseIf j.SelectedAudioStream IsNot Nothing Then
             strOptions &= " -map 0:" & j.SelectedAudioStream.StreamIndex.ToString
         End If
 
