@@ -334,6 +334,16 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
+    ''' Shorten takes the WAV source, then the target. A WAV source is read as it is; any other
+    ''' is read from the temp.wav that the decoding task writes.
+    ''' </summary>
+    Public Function ShortenOptions(ByRef j As Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
+        Dim WorkFile As String = IO.Path.Combine(j.ProjectFolder, "temp.wav")
+        If j.IsWAV Then WorkFile = j.SourceFile.q
+        Return """" & ShortenEnc.ExePath & """ """ & WorkFile & """ """ & TargetFile.q & """"
+    End Function
+
+    ''' <summary>
     ''' Returns the piped line for the caller to schedule.
     ''' </summary>
     Public Function SpeexOptions(ByRef j As Job, ByVal TargetFile As modMediaInfo.MediaFile) As String

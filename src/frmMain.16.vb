@@ -308,6 +308,14 @@ Partial Public Class frmMain
                 End If
                 j.TaskList.Add(New Task("tta", TTAOptions(j, j.TargetFile), True, "[Encoding] "))
 
+            Case "shorten"
+                Dim WAVFile As MediaFile
+                If Not j.IsWAV Then
+                    WAVFile = New MediaFile(Path.Combine(j.ProjectFolder, "temp.wav"), False)
+                    j.TaskList.Add(New Task("ffmpeg", FFmpegOptions_EncodeWAV(j, WAVFile), True, "[Decoding] "))
+                End If
+                j.TaskList.Add(New Task("shorten", ShortenOptions(j, j.TargetFile), True, "[Encoding] "))
+
             Case "speex"
                 j.TaskList.Add(New Task("speex", SpeexOptions(j, j.TargetFile), True, ""))
         End Select
