@@ -310,7 +310,7 @@ Partial Public Class frmMain
                     s &= " -acodec " & modMain.SelectedAudioCodec
                     s &= frmLibmp3lame.FFmpegOptions()
 
-                Case "libfaac", "mp2",
+                Case "aac", "libfaac", "mp2",
                      "vorbis", "wmav1", "wmav2",
                      "ac3", "sonic", "g726",
                      "libgsm", "libgsm_ms"

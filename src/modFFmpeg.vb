@@ -96,6 +96,7 @@ Public Module modFFmpeg
             With m_AudioCodecs
                 .Add("disable")
                 .Add("copy")
+                .Add("aac")
                 .Add("libfaac")
                 .Add("ac3")
                 .Add("alac")
