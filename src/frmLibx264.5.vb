@@ -90,8 +90,8 @@ Partial Public Class frmLibx264
             XML_LoadOption(root, "DeadZoneInter", numDeadzoneInter, 0)
             XML_LoadOption(root, "DeadZoneIntra", numDeadzoneIntra, 0)
 
-            XML_LoadOption(root, "KeyframeInterval", numKeyIntMin, 0)
-            XML_LoadOption(root, "MinGOPSize", numKeyIntMax, 0)
+            XML_LoadOption(root, "KeyframeInterval", numKeyIntMax, 0)
+            XML_LoadOption(root, "MinGOPSize", numKeyIntMin, 0)
 
             ' The same SCDSensitivity tag drives both the checkbox and the threshold value.
             XML_LoadOption(root, "SCDSensitivity", chkKeyFrameAdaptive, False)
