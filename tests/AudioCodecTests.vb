@@ -159,4 +159,34 @@ Public Class AudioCodecTests
         Assert.Equal(" -b:a 12200", Forms.frmAMR.FFmpegOptions)
     End Sub
 
+    <Fact>
+    Public Sub ShortenJobDecodesToWAVForTheShortenTool()
+        Program.Start()
+        Program.Main.LoadSafeDefaults()
+        Program.Main.miEncoderShorten.PerformClick()
+        Try
+            Dim j As New Job(Program.Clip("acodec.avi"))
+            modMain.OutputFolder = Path.Combine(Path.GetTempPath(), "ffcoder-tests")
+            Program.Main.PrepareJob(j)
+            Assert.Equal({"ffmpeg", "shorten"}, j.TaskList.Select(Function(t) t.EncoderName).ToArray())
+            Dim wav As String = Path.Combine(j.ProjectFolder, "temp.wav")
+            Assert.EndsWith("shorten.exe"" """ & wav & """ """ & j.TargetFile.q & """", j.TaskList(1).Arguments)
+            Assert.Equal(0, Run("sh", "-c '" & j.TaskList(0).Arguments & "'"))
+            Assert.Equal("pcm_s16le", Probe(wav, "codec_name"))
+        Finally
+            Program.Main.miEncoderAutomatic.PerformClick()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FFmpegTakesItsOwnAACForAnMP4Container()
+        Dim j As Job = NewJob("mka", "libmp3lame", "ffmpeg")
+        Program.Main.select_FileFormat("mp4")
+        Assert.Equal("aac", DirectCast(Program.Main.cmbAudioCodec.SelectedItem, Codec).CodecName)
+        Dim args As String = Program.Main.FFmpegOptions_Audio(j, 1)
+        Assert.StartsWith(" -acodec aac", args)
+        Assert.Equal(0, Run("ffmpeg", "-v error -y -i """ & j.SourceFile.q & """ -vn" & args & " """ & j.TargetFile.q & ".mp4"""))
+        Assert.StartsWith("aac,", Probe(j.TargetFile.q & ".mp4"))
+    End Sub
+
 End Class

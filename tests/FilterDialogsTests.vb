@@ -117,4 +117,19 @@ Public Class FilterDialogsTests
         Assert.Equal("c = c.Sharpen(0.3)", CType(item.Tag, modClasses.AvisynthFilter).Script)
     End Sub
 
+    <Fact>
+    Public Sub ScalingRoundsUpToSixteenWithinTheMaximumAndShowsTheFrameAspect()
+        NewJob()
+        Dim frm = Forms.frmReScale
+        frm.Show()
+        frm.numWidth.Value = 330
+        frm.numHeight.Value = 2995
+        frm.cmdRoundUpWidth.PerformClick()
+        frm.cmdRoundUpHeight.PerformClick()
+        frm.Hide()
+        Assert.Equal(336D, frm.numWidth.Value)
+        Assert.Equal(2992D, frm.numHeight.Value)
+        Assert.Equal("0.112", frm.lblFAR.Text)
+    End Sub
+
 End Class

@@ -143,4 +143,17 @@ Public Class VideoCodecDialogsTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub MeGUIImportTakesTheKeyframeIntervalAsMaximumAndTheMinimumGOPSize()
+        NewJob("libx264", "megui.avi")
+        Dim file As String = Path.Combine(Path.GetTempPath(), "ffcoder-tests", "megui-import.xml")
+        IO.File.WriteAllText(file, "<GenericProfileOfx264Settings><Name>x</Name><Settings><KeyframeInterval>120</KeyframeInterval><MinGOPSize>12</MinGOPSize></Settings></GenericProfileOfx264Settings>")
+        Try
+            Assert.True(Forms.frmLibx264.ImportPreset_XMLFile_MeGUI(file))
+            Assert.Contains(":min-keyint=12:keyint=120:", Forms.frmLibx264.FFmpegOptions(1))
+        Finally
+            IO.File.Delete(Path.Combine(modMain.folder_presets_codec_libx264, "megui-import.xml"))
+        End Try
+    End Sub
+
 End Class
