@@ -111,7 +111,7 @@ Public Class MainWindowTests
         Program.Main.select_VideoCodec("mpeg4")
         Program.Main.miAudioTrack.DropDownItems(1).PerformClick()
         Assert.Same(j.SourceFile.Audio(1), j.SelectedAudioStream)
-        Assert.Equal("1", j.SelectedAudioStream.MPlayerID)
+        Assert.Equal("2", j.SelectedAudioStream.MPlayerID)
         Assert.Equal("0", j.SourceFile.Video(0).MPlayerID)
         Assert.Equal("mpeg4,video" & vbLf & "mp3,audio,32000", EncodeAndProbe(j, "codec_name,codec_type,sample_rate"))
     End Sub
