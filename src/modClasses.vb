@@ -686,12 +686,15 @@ Public Module modClasses
 			Return scriptPath
 		End Function
 		''' <summary>
-		''' Process.Kill ends only Proc itself. Errors, such as the process exiting between the
-		''' check and Kill, are ignored.
+		''' The process manager ends the tool's processes, as it suspends and resumes them, while
+		''' they still hang below Proc; then Proc itself ends (in script mode the command
+		''' interpreter, whose pipe partners die with the tool). Errors, such as the process exiting
+		''' between the check and Kill, are ignored.
 		''' </summary>
 		Public Sub KillProcessTree() Implements IEncoder.KillProcessTree
 			Try
 				If Proc IsNot Nothing AndAlso Proc.HasExited = False Then
+					ProcManagerTool.KillProcess(Me.ExeName)
 					Proc.Kill()
 				End If
 			Catch ex As Exception
