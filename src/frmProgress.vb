@@ -12,8 +12,14 @@ Public Class frmProgress
         cmdStop.Image = My.Resources.imgStop
     End Sub
 
+    ''' <summary>
+    ''' The batch starts after the handler, so that a batch that ends at once can hide the window.
+    ''' </summary>
     Private Sub frmProgress_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
-        If Me.Visible AndAlso Not BatchEncodingIsInProgress Then StartBatch()
+        If Me.Visible AndAlso Not BatchEncodingIsInProgress Then
+            BatchEncodingIsInProgress = True
+            Me.BeginInvoke(New MethodInvoker(AddressOf StartBatch))
+        End If
     End Sub
 
     Private Sub StartBatch()
