@@ -136,6 +136,11 @@ Public Class frmProgress
         Dim Position As Double = PositionSeconds(enc.Status_Position)
         Dim Percent As Double = Val(enc.Status_ProgressPercent)
         If enc.Status_ProgressPercent = "" AndAlso j.TotalDuration > 0 Then Percent = Position * 100 / j.TotalDuration
+        ' A tool that reports neither percent nor position (x264 fed by a pipe) counts the frames done.
+        If enc.Status_ProgressPercent = "" AndAlso enc.Status_Position = "" AndAlso j.FrameCount > 0 Then
+            Percent = Val(enc.Status_FramesEncoded) * 100 / j.FrameCount
+            Position = Percent * j.TotalDuration / 100
+        End If
         Percent = Math.Max(0, Math.Min(100, Percent))
 
         j.EncodingProgress = CInt((TaskIndex * 100 + Percent) / j.TaskList.Count)
