@@ -95,16 +95,22 @@ Public Class frmProgress
         If Not t.Successful Then
             j.Done = False
             If StopRequested Then j.JobStatus = "stopped" Else j.JobStatus = "error"
-            NextJob()
         ElseIf TaskIndex < j.TaskList.Count - 1 Then
             TaskIndex += 1
             RunTask()
+            Exit Sub
         Else
             j.Done = True
             j.JobStatus = "done"
             j.EncodingProgress = 100
-            NextJob()
         End If
+        ' The job has ended: its two-pass logs and those the tools leave in their folder go.
+        For Each f As String In j.PassLogFiles
+            deleteFile(f)
+            deleteFile(f & ".mbtree")
+        Next
+        FFmpegEncoder.RemoveTempFiles()
+        NextJob()
     End Sub
 
     Private Sub FinishBatch()
