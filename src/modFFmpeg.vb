@@ -168,6 +168,9 @@ Public Module modFFmpeg
             strDeleteFile = Path.Combine(ParentFolder, "ffmpeg2pass-0.log")
             Call deleteFile(strDeleteFile)
 
+            strDeleteFile = Path.Combine(ParentFolder, "ffmpeg2pass-0.log.mbtree")
+            Call deleteFile(strDeleteFile)
+
             strDeleteFile = Path.Combine(ParentFolder, "ffmpeg2pass-1.log")
             Call deleteFile(strDeleteFile)
 
