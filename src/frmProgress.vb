@@ -5,6 +5,11 @@ Public Class frmProgress
     Private EncodingWorker As Worker
     Private JobIndex, TaskIndex As Integer
     Private StopRequested, Paused As Boolean
+    ' Directory watch: the files already taken from the watch folders, and the size each new file
+    ' had at the last look (a file is taken once its size stops changing, i.e. it is copied in).
+    Private WatchedFiles As New List(Of String)
+    Private WatchedSizes As New Dictionary(Of String, Long)
+    Private WithEvents tmrWatch As New Timer With {.Interval = 2000}
 
     Sub Initialize_ApplicationStart()
         System.Threading.Thread.CurrentThread.CurrentCulture = CULTURE_EN_US
@@ -34,11 +39,25 @@ Public Class frmProgress
         PerfTimer.Reset()
         PerfTimer.Start()
         JobIndex = -1
+        ' In directory watch mode the jobs are the media files of the watch folders.
+        If DirectoryWatchMode Then
+            JobList = New List(Of Job)
+            WatchedFiles.Clear()
+            WatchedSizes.Clear()
+            AddWatchedFiles()
+        End If
         NextJob()
     End Sub
 
     Private Sub NextJob()
         JobIndex += 1
+        If DirectoryWatchMode AndAlso Not StopRequested AndAlso JobIndex >= JobList.Count Then
+            ' Looks again for new files after a while, until Stop.
+            lblJob.Text = "Watching the folders for new files..."
+            lblTask.Text = ""
+            tmrWatch.Start()
+            Exit Sub
+        End If
         If StopRequested OrElse JobIndex >= JobList.Count Then
             FinishBatch()
             Exit Sub
@@ -47,6 +66,8 @@ Public Class frmProgress
         lblJob.Text = "Job " & (JobIndex + 1).ToString & "/" & JobList.Count.ToString & ": " & j.ToString
         j.EncodingProgress = 0
         frmMain.PrepareJob(j)
+        ' The output of a watched job is not taken as a new source, even in a watch folder.
+        If j.TargetFile IsNot Nothing Then WatchedFiles.Add(j.TargetFile.q)
         If j.DoNotTranscode OrElse j.TaskList.Count = 0 Then
             j.JobStatus = "error"
             NextJob()
@@ -113,9 +134,38 @@ Public Class frmProgress
         NextJob()
     End Sub
 
+    ''' <summary>
+    ''' Adds a job for each media file of the watch folders that is new and no longer growing.
+    ''' </summary>
+    Private Sub AddWatchedFiles()
+        For Each folder As ListViewItem In frmOptions.lvWatchFolders.Items
+            If Not Directory.Exists(folder.Text) Then Continue For
+            For Each f As String In Directory.GetFiles(folder.Text)
+                Dim size As Long = New FileInfo(f).Length
+                Dim lastSize As Long
+                If WatchedFiles.Contains(f) Then Continue For
+                If WatchedSizes.TryGetValue(f, lastSize) AndAlso lastSize = size Then
+                    WatchedFiles.Add(f)
+                    Dim j As New Job(f)
+                    If j.SourceFile.InfoAvailable Then JobList.Add(j) Else j.DeleteProjectFolder()
+                Else
+                    WatchedSizes(f) = size
+                End If
+            Next
+        Next
+    End Sub
+
+    Private Sub tmrWatch_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrWatch.Tick
+        tmrWatch.Stop()
+        AddWatchedFiles()
+        JobIndex -= 1
+        NextJob()
+    End Sub
+
     Private Sub FinishBatch()
         PerfTimer.Stop()
         BatchEncodingIsInProgress = False
+        DirectoryWatchMode = False
         Dim BatchLog As String = ""
         For Each j As Job In JobList
             BatchLog &= PadHeader(j.ToString & " [" & j.JobStatus & "]") & vbCrLf & j.JobLog & vbCrLf
@@ -159,11 +209,11 @@ Public Class frmProgress
 
     Private Sub cmdPause_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPause.Click
         If Paused Then
-            EncodingWorker.ActiveEncoderInstance.ResumeProcessTree()
+            EncodingWorker.ActiveEncoderInstance?.ResumeProcessTree()
             PerfTimer.Start()
             cmdPause.Image = My.Resources.imgPause
         Else
-            EncodingWorker.ActiveEncoderInstance.SuspendProcessTree()
+            EncodingWorker.ActiveEncoderInstance?.SuspendProcessTree()
             PerfTimer.Stop()
             cmdPause.Image = My.Resources.imgResume
         End If
@@ -172,7 +222,13 @@ Public Class frmProgress
 
     Private Sub cmdStop_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdStop.Click
         StopRequested = True
-        EncodingWorker.ActiveEncoderInstance.KillProcessTree()
+        If tmrWatch.Enabled Then
+            ' Nothing runs while the folders are watched.
+            tmrWatch.Stop()
+            FinishBatch()
+        Else
+            EncodingWorker.ActiveEncoderInstance.KillProcessTree()
+        End If
     End Sub
 
     Private Sub frmProgress_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
