@@ -134,4 +134,17 @@ Public Class ProgressTests
         Assert.Equal({"first.avi", "second.avi"}, Directory.GetFiles(modMain.OutputFolder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub TwoPassJobsLeaveNoPassLogs()
+        Global.FFCoder.My.MyProject.Forms.frmLibxvid.EncodingMode = "2pass"
+        Dim j As Job = RunJobs(Program.Clip("progress.avi"), False, "ffmpeg", "avi", "libxvid")
+        Assert.Equal("done", j.JobStatus)
+        Assert.NotEmpty(j.PassLogFiles)
+        Assert.DoesNotContain(j.PassLogFiles, Function(f) System.IO.File.Exists(f))
+        ' Snow's pass log is ffmpeg's own, in the tools' folder.
+        Global.FFCoder.My.MyProject.Forms.frmSnow.cmbVideoMode.SelectedIndex = 2
+        Assert.Equal("done", RunJobs(Program.Clip("progress.avi"), False, "ffmpeg", "avi", "snow").JobStatus)
+        Assert.Empty(Directory.GetFiles(modMain.FFmpegEncoder.ParentFolder, "ffmpeg2pass*"))
+    End Sub
+
 End Class
