@@ -211,9 +211,9 @@ Partial Public Class frmMain
 
         Dim WorkFile As String = ""
 
-        ' DecodeAvs is always True, so the source is always temp.wav in ProjectFolder, never
-        ' SourceFile; that file must exist before this line runs.
-        Dim DecodeAvs As Boolean = True
+        ' A WAV source is read as it is; any other is read from the temp.wav in ProjectFolder
+        ' that the decoding task writes.
+        Dim DecodeAvs As Boolean = Not j.IsWAV
         WorkFile = IO.Path.Combine(j.ProjectFolder, "temp.wav")
         If DecodeAvs Then strSourceOpt = " """ & WorkFile & """" Else strSourceOpt = " """ & j.SourceFile.q & """"
         strTargetOpt = " """ & TargetFile.q & """"
@@ -224,8 +224,10 @@ Partial Public Class frmMain
         ' selected stream's layout, e.g. 2 channels at 48000 Hz gives --channels=2
         ' --sample-rate=48000.
         strCmdLine &= " --endian=little --sign=unsigned --bps=16"
-        strCmdLine &= " --channels=" & j.SelectedAudioStream.Channels.ToString
-        strCmdLine &= " --sample-rate=" & j.SelectedAudioStream.SamplingRate.ToString
+        If j.SelectedAudioStream IsNot Nothing Then
+            strCmdLine &= " --channels=" & j.SelectedAudioStream.Channels.ToString
+            strCmdLine &= " --sample-rate=" & j.SelectedAudioStream.SamplingRate.ToString
+        End If
         ' -f overwrites an existing target.
         strCmdLine &= " -f "
         strCmdLine &= " -o" & strTargetOpt
@@ -290,7 +292,7 @@ Partial Public Class frmMain
 
         Dim WorkFile As String = ""
 
-        Dim DecodeAvs As Boolean = True
+        Dim DecodeAvs As Boolean = Not j.IsWAV
         WorkFile = IO.Path.Combine(j.ProjectFolder, "temp.wav")
         If DecodeAvs Then strSourceOpt = " """ & WorkFile & """" Else strSourceOpt = " """ & j.SourceFile.q & """"
         strTargetOpt = " """ & TargetFile.q & """"
@@ -316,7 +318,7 @@ Partial Public Class frmMain
 
         Dim WorkFile As String = ""
 
-        Dim DecodeAvs As Boolean = True
+        Dim DecodeAvs As Boolean = Not j.IsWAV
         WorkFile = IO.Path.Combine(j.ProjectFolder, "temp.wav")
         If DecodeAvs Then strSourceOpt = " """ & WorkFile & """" Else strSourceOpt = " """ & j.SourceFile.q & """"
         strTargetOpt = " """ & TargetFile.q & """"

@@ -189,4 +189,32 @@ Public Class AudioCodecTests
         Assert.StartsWith("aac,", Probe(j.TargetFile.q & ".mp4"))
     End Sub
 
+    <Fact>
+    Public Sub FLACTakesAWAVSourceAsItIsAndALoadedAudioFileThroughTheDecoder()
+        Program.Start()
+        Program.Main.LoadSafeDefaults()
+        Program.Main.miEncoderFLAC.PerformClick()
+        Try
+            modMain.OutputFolder = Path.Combine(Path.GetTempPath(), "ffcoder-tests")
+            Dim j As New Job(Program.Clip("acodec.wav", "-f lavfi -i sine=duration=2"))
+            Program.Main.PrepareJob(j)
+            Assert.Equal({"flac"}, j.TaskList.Select(Function(t) t.EncoderName).ToArray())
+            Assert.Equal(0, Run("sh", "-c '" & j.TaskList(0).Arguments & "'"))
+            Assert.Equal("flac,44100", Probe(j.TargetFile.q, "codec_name,sample_rate"))
+
+            ' Audio Track > Load Audio File... leaves no stream of the source chosen.
+            j = New Job(Program.Clip("acodec.avi"))
+            j.SelectedAudioFile = New MediaFile(Program.Clip("acodec-22050.mp3", "-f lavfi -i sine=duration=2:sample_rate=22050"))
+            j.SelectedAudioStream = Nothing
+            Program.Main.PrepareJob(j)
+            Assert.Equal({"ffmpeg", "flac"}, j.TaskList.Select(Function(t) t.EncoderName).ToArray())
+            For Each t In j.TaskList
+                Assert.Equal(0, Run("sh", "-c '" & t.Arguments & "'"))
+            Next
+            Assert.Equal("flac,22050", Probe(j.TargetFile.q, "codec_name,sample_rate"))
+        Finally
+            Program.Main.miEncoderAutomatic.PerformClick()
+        End Try
+    End Sub
+
 End Class
