@@ -347,10 +347,12 @@ Partial Public Class frmLibx264
                 MsgLog &= vbNewLine
             Next
 
+            ' LoadSession clears MsgLog, so the import log is kept aside for the window below.
+            Dim importLog As String = MsgLog
             LoadSession()
             Cursor = Cursors.Default
 
-            If MsgLog <> "" Then frmStatusLog.ShowLog(MsgLog)
+            If importLog <> "" Then frmStatusLog.ShowLog(importLog)
         End If
 
     End Sub

@@ -259,10 +259,12 @@ Partial Public Class frmLibxvid
                 MsgLog &= vbCrLf
             Next
 
+            ' LoadSession clears MsgLog, so the import log is kept aside for the window below.
+            Dim importLog As String = MsgLog
             LoadSession()
 
             Me.Cursor = Cursors.Default
-            If MsgLog <> "" Then frmStatusLog.ShowLog(MsgLog)
+            If importLog <> "" Then frmStatusLog.ShowLog(importLog)
         End If
     End Sub
 

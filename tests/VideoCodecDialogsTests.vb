@@ -156,4 +156,38 @@ Public Class VideoCodecDialogsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ImportFromTheX264AndXvidDialogsShowsItsReport()
+        NewJob("libx264", "megui.avi")
+        Dim file As String = Path.Combine(Path.GetTempPath(), "ffcoder-tests", "megui-report.xml")
+        Dim report As String = Nothing
+        ' The file dialog opens the file named below; the report window is read and closed.
+        Dim answer As New Timer With {.Interval = 300, .Enabled = True}
+        AddHandler answer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms
+                                        If f Is Forms.frmStatusLog AndAlso f.Visible Then
+                                            report = Forms.frmStatusLog.txtLog.Text : f.Close() : Exit For
+                                        ElseIf f.Modal AndAlso f IsNot Forms.frmStatusLog Then
+                                            f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick() : Exit For
+                                        End If
+                                    Next
+                                End Sub
+        Try
+            For Each dialog In {Tuple.Create(Forms.frmLibx264.dlgPresetImport, Forms.frmLibx264.miImport, "x264"), Tuple.Create(Forms.frmLibxvid.dlgPresetImport, Forms.frmLibxvid.miImport, "xvid")}
+                Dim root As String = "GenericProfileOf" & dialog.Item3 & "Settings"
+                For Each content As String In {"<" & root & "><Name>x</Name><Settings></Settings></" & root & ">", "<nothing/>"}
+                    IO.File.WriteAllText(file, content)
+                    report = Nothing
+                    dialog.Item1.FileName = file
+                    dialog.Item2.PerformClick()
+                    Assert.Contains(If(content = "<nothing/>", "Import failed!", "Imported successfully"), report)
+                Next
+            Next
+        Finally
+            answer.Dispose()
+            IO.File.Delete(Path.Combine(modMain.folder_presets_codec_libx264, "megui-report.xml"))
+            IO.File.Delete(Path.Combine(modMain.folder_presets_codec_libxvid, "megui-report.xml"))
+        End Try
+    End Sub
+
 End Class
