@@ -1,6 +1,7 @@
 Public Class frmDVD
 
     Public addDVDMode As Boolean
+    Private boldFont As Font
 
     Public Sub addFile(ByVal File As String)
         Dim m As New modMediaInfo.MediaFile(File, True)
@@ -85,6 +86,7 @@ Public Class frmDVD
             For Each i In items
                 lvFiles.Items.RemoveAt(i)
             Next
+            HighlightRows()
         End If
         ChangeButtonText()
     End Sub
@@ -167,11 +169,14 @@ Public Class frmDVD
 
     Private Sub lvFiles_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvFiles.SelectedIndexChanged
         For Each lvi As ListViewItem In lvFiles.Items
-            lvi.Font = New Font(lvi.Font, FontStyle.Regular)
+            lvi.Font = lvFiles.Font
         Next
         If lvFiles.SelectedItems.Count > 0 Then
             ' Only the first selected row is bolded. All the others were reset to regular above.
-            lvFiles.SelectedItems.Item(0).Font = New Font(lvFiles.SelectedItems.Item(0).Font, FontStyle.Bold)
+            If boldFont Is Nothing Then
+                boldFont = New Font(lvFiles.Font, FontStyle.Bold)
+            End If
+            lvFiles.SelectedItems.Item(0).Font = boldFont
         End If
     End Sub
 
