@@ -35,10 +35,11 @@ Public Class frmDisplay
         Width = OriginalWidth * ScaleLevel / 100
         Height = OriginalHeight * ScaleLevel / 100
 
-        Dim X As Integer = (CInt(AvailableArea.Width / 2) - CInt(Width / 2))
-        Dim Y As Integer = (CInt(AvailableArea.Height / 2) - CInt(Height / 2))
+        Dim X As Integer = AvailableArea.X + (CInt(AvailableArea.Width / 2) - CInt(Width / 2))
+        Dim Y As Integer = AvailableArea.Y + (CInt(AvailableArea.Height / 2) - CInt(Height / 2))
 
         For Each MenuItem As ToolStripMenuItem In miZoom.DropDownItems
+            RemoveHandler MenuItem.Click, AddressOf miZoomItem_Click
             AddHandler MenuItem.Click, AddressOf miZoomItem_Click
         Next
 
@@ -65,8 +66,8 @@ Public Class frmDisplay
     End Sub
 
     Private Sub frmDisplay_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Once ShowWindow has set an anchor, closing only hides the window.
-        If AnchorForm IsNot Nothing Then
+        ' Once ShowWindow has set an anchor, a user close only hides the window.
+        If AnchorForm IsNot Nothing AndAlso e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
             Me.Hide()
         End If
