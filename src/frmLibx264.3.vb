@@ -548,7 +548,7 @@ Partial Public Class frmLibx264
             Return False
         End If
 
-        If SubNode.Attributes("Codec").Value <> "libx264" Then
+        If SubNode.GetAttribute("Codec") <> "libx264" Then
             MsgLog &= "This FFCoder x264 preset file is not valid!" & vbNewLine
             MsgLog &= "Codec name does not match!" & vbNewLine
             Return False
