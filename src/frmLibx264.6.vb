@@ -168,6 +168,8 @@ Partial Public Class frmLibx264
     ''' </summary>
     Sub TuneDefault()
         chkDeblock.Checked = True
+        chkCABAC.Checked = True
+        chkWeightB.Checked = True
         numDeblockAlpha.Value = 0
         numDeblockBeta.Value = 0
         numPsyRD.Value = 1
