@@ -373,6 +373,9 @@ Partial Public Class frmLibxvid
 	Public Sub ApplyProfile(ByVal Profile As String)
 		Select Case Profile
 			Case "unrestricted"
+				Me.numVBVBufferSize.Enabled = True
+				Me.numVBVMaxrate.Enabled = True
+				Me.numVBVPeakRate.Enabled = True
 			Case Else
 				' Every profile except "unrestricted" disables the three VBV boxes.
 				Me.numVBVBufferSize.Enabled = False
@@ -398,7 +401,7 @@ Partial Public Class frmLibxvid
 
 		Select Case Profile
 			' These profiles force H.263 quantization and switch off and lock QPEL and GMC.
-			Case "asp0", "asp1", "asp2", "asp3", "asp4", "asp5" : Me.optH263.Checked = True : Me.optMPEG.Enabled = False : Me.chkQPEL.Checked = False : Me.chkQPEL.Enabled = False : Me.chkGMC.Checked = False : Me.chkGMC.Enabled = False
+			Case "sp0", "sp1", "sp2", "sp3" : Me.optH263.Checked = True : Me.optMPEG.Enabled = False : Me.chkQPEL.Checked = False : Me.chkQPEL.Enabled = False : Me.chkGMC.Checked = False : Me.chkGMC.Enabled = False
 			Case Else : Me.optMPEG.Enabled = True : Me.chkQPEL.Enabled = True : Me.chkGMC.Enabled = True
 		End Select
 
