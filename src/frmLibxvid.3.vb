@@ -174,7 +174,7 @@ Partial Public Class frmLibxvid
         End If
 
         ' The codec check keeps presets saved for another codec out of this window.
-        If data.Attributes("Codec").Value <> "libxvid" Then
+        If data.GetAttribute("Codec") <> "libxvid" Then
             MsgLog &= "This FFCoder XVID preset file is not valid!" & vbCrLf
             MsgLog &= "Codec name does not match!" & vbCrLf
             Return False
