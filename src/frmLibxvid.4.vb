@@ -150,6 +150,11 @@ Partial Public Class frmLibxvid
             Return False
         End If
 
+        If root.Item("Name") Is Nothing Then
+            MsgLog &= "This MeGUI XVID preset file is not valid!" & vbCrLf
+            MsgLog &= "<Name> element is missing!" & vbCrLf
+            Return False
+        End If
         presetName = root.Item("Name").InnerText
 
         rootChild = root.Item("Settings")
