@@ -836,7 +836,7 @@ Partial Public Class frmMain
         Dim strOptions As String = ""
         Dim decoderName As String = ""
         Dim strSource As String = " """ & j.InputFile.q & """"
-        Dim strTarget As String = " """ & j.TargetFile.q & """"
+        Dim strTarget As String = " """ & TargetFile.q & """"
 
         If j.InputFile.Extension = ".avs" And Not frmAF.IsNeroSinkUsed(j) Then
             strOptions &= Wavi_Decode_Audio_to_Pipe(j, False)
