@@ -220,10 +220,10 @@ Partial Public Class frmMain
 
         strCmdLine &= """" & FLACEnc.ExePath & """"
         strCmdLine &= frmFLAC.FLACOptions
-        ' These options describe the input as 16-bit little-endian unsigned samples with the
+        ' These options describe the input as 16-bit little-endian signed samples with the
         ' selected stream's layout, e.g. 2 channels at 48000 Hz gives --channels=2
         ' --sample-rate=48000.
-        strCmdLine &= " --endian=little --sign=unsigned --bps=16"
+        strCmdLine &= " --endian=little --sign=signed --bps=16"
         If j.SelectedAudioStream IsNot Nothing Then
             strCmdLine &= " --channels=" & j.SelectedAudioStream.Channels.ToString
             strCmdLine &= " --sample-rate=" & j.SelectedAudioStream.SamplingRate.ToString
