@@ -163,7 +163,7 @@ Partial Public Class frmMain
                     Case "vfw"
                         Select Case SelectedFileFormat
                             Case "avi"
-                                j.TaskList.Add(New Task(AudioEncoder.Name, AVS2AVIOptions(j, j.TargetFile), True, ""))
+                                j.TaskList.Add(New Task("avs2avi", AVS2AVIOptions(j, j.TargetFile), True, ""))
                                 Exit Sub
                         End Select
                     Case "libtheora" 'Theora
@@ -210,6 +210,7 @@ Partial Public Class frmMain
                     WavPack_AddTasks(j, j.TargetAudioFile)
                     '*******************************************************************************************************************************************
                 Case "flac"  'FLAC
+                    j.TargetAudioFile = New MediaFile(Path.Combine(j.ProjectFolder, "audio.flac"), False)
                     ' A non-WAV source is decoded into temp.wav first, and that task is added
                     ' ahead of the encoding task.
                     If Not j.IsWAV Then
@@ -217,30 +218,29 @@ Partial Public Class frmMain
                         j.TaskList.Add(New Task("ffmpeg", FFmpegOptions_EncodeWAV(j, targetFile), True, "[Audio][Decoding] "))
                     End If
                     j.TaskList.Add(New Task("flac", FLACOptions(j, j.TargetAudioFile), True, "[Audio][Encoding] "))
-                    Exit Sub
                 Case "mpc"  'MusePack
+                    j.TargetAudioFile = New MediaFile(Path.Combine(j.ProjectFolder, "audio.mpc"), False)
                     j.TaskList.Add(New Task("mpc", MusePackOptions(j, j.TargetAudioFile), True, ""))
-                    Exit Sub
                 Case "ape"  'Monkey's Audio
+                    j.TargetAudioFile = New MediaFile(Path.Combine(j.ProjectFolder, "audio.ape"), False)
                     If Not j.IsWAV Then
                         Dim targetFile As New MediaFile(Path.Combine(j.ProjectFolder, "temp.wav"), False)
                         j.TaskList.Add(New Task("ffmpeg", FFmpegOptions_EncodeWAV(j, targetFile), True, "[Audio][Decoding] "))
                     End If
                     j.TaskList.Add(New Task("ape", APEOptions(j, j.TargetAudioFile), True, "[Audio][Encoding] "))
-                    Exit Sub
                 Case "ofr"  'Optimifrog
+                    j.TargetAudioFile = New MediaFile(Path.Combine(j.ProjectFolder, "audio.ofr"), False)
                     j.TaskList.Add(New Task("ofr", OFROptions(j, j.TargetAudioFile), True, ""))
-                    Exit Sub
                 Case "tta"  'True Audio
+                    j.TargetAudioFile = New MediaFile(Path.Combine(j.ProjectFolder, "audio.tta"), False)
                     If Not j.IsWAV Then
                         Dim targetFile As New MediaFile(Path.Combine(j.ProjectFolder, "temp.wav"), False)
                         j.TaskList.Add(New Task("ffmpeg", FFmpegOptions_EncodeWAV(j, targetFile), True, "[Audio][Decoding] "))
                     End If
                     j.TaskList.Add(New Task("tta", TTAOptions(j, j.TargetAudioFile), True, "[Audio][Encoding] "))
-                    Exit Sub
                 Case "speex"  'Speex
+                    j.TargetAudioFile = New MediaFile(Path.Combine(j.ProjectFolder, "audio.spx"), False)
                     j.TaskList.Add(New Task("speex", SpeexOptions(j, j.TargetAudioFile), True, ""))
-                    Exit Sub
                 Case Else  'FFmpeg
                     ' Any audio codec not listed above is encoded by ffmpeg into audio.mka.
                     j.TargetAudioFile = New MediaFile(Path.Combine(j.ProjectFolder, "audio.mka"), False)
