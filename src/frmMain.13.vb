@@ -71,7 +71,7 @@ Partial Public Class frmMain
         ' Stops without opening any dialog if Avisynth is not available.
         If Not CheckAndInstallAvisynth() Then Exit Sub
 
-        dlgAddFiles.Title = "Select IFO file for the DVD title"
+        dlgAddDVD.Title = "Select IFO file for the DVD title"
         frmDVD.imgInfo.Hide()
 
         If dlgAddDVD.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -146,7 +146,7 @@ Partial Public Class frmMain
             End If
 
             frmWait.Close()
-            dlgAddDVD.Filter = "DVD VOB (*.vob)|*.vob"
+            frmDVD.dlgAddFiles.Filter = "DVD VOB (*.vob)|*.vob"
 
             If frmDVD.ShowWindow(True) = Windows.Forms.DialogResult.OK Then
 
