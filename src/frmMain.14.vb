@@ -290,9 +290,10 @@ Partial Public Class frmMain
             ' selected regions, no Trim is written and the whole clip is returned.
             If SegmentFirst Then
                 SegmentFirst = False
-                sb.AppendLine("c = c.Trim(" & StartFrame.ToString & "," & EndFrame.ToString & ")")
+                sb.AppendLine("gui_Source = c")
+                sb.AppendLine("c = gui_Source.Trim(" & StartFrame.ToString & "," & EndFrame.ToString & ")")
             Else
-                sb.AppendLine("c = c ++ c.Trim(" & StartFrame.ToString & "," & EndFrame.ToString & ")")
+                sb.AppendLine("c = c ++ gui_Source.Trim(" & StartFrame.ToString & "," & EndFrame.ToString & ")")
             End If
         Next
         sb.AppendLine()
@@ -427,6 +428,7 @@ Partial Public Class frmMain
                     While Not p.HasExited
                         My.Application.DoEvents()
                     End While
+                    p.Dispose()
                     ' This is shown once the process exits, whatever its exit code. The return
                     ' value comes from the registry recheck below.
                     MessageBox.Show("Avisynth was installed successfully", "", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
@@ -453,6 +455,7 @@ Partial Public Class frmMain
                     While Not p.HasExited
                         My.Application.DoEvents()
                     End While
+                    p.Dispose()
                     MessageBox.Show("Haali Media Splitter was installed successfully", "", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 End If
             End If
