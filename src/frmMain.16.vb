@@ -334,14 +334,15 @@ Partial Public Class frmMain
             Dim ProcessingFile As String = Path.Combine(j.ProjectFolder, "script-" & j.TaskList.IndexOf(CurrentTask).ToString & ".cmd")
             ' PAUSE keeps the console window open after the task finishes.
             Dim ScriptContents As String = "@ECHO OFF" & vbCrLf & CurrentTask.Script & vbCrLf & "PAUSE"
-            ' ASCII encoding writes any non-ASCII character, such as one in a path, as '?'.
-            My.Computer.FileSystem.WriteAllText(ProcessingFile, ScriptContents, False, System.Text.Encoding.ASCII)
+            ' Written in the system's OEM code page, which cmd.exe uses to read batch files. The
+            ' thread's culture is fixed to en-US, so the installed culture gives that code page.
+            My.Computer.FileSystem.WriteAllText(ProcessingFile, ScriptContents, False, System.Text.Encoding.GetEncoding(System.Globalization.CultureInfo.InstalledUICulture.TextInfo.OEMCodePage))
         Next
 
     End Sub
 
     Public Sub SaveScript(ByVal File As String, ByVal Contents As String)
-        ' Same ASCII rule as the task scripts: non-ASCII characters become '?'.
+        ' ASCII encoding: non-ASCII characters become '?'.
         My.Computer.FileSystem.WriteAllText(File, Contents, False, System.Text.Encoding.ASCII)
     End Sub
 
@@ -391,8 +392,9 @@ Partial Public Class frmMain
             Else
                 miFFDShowHideIcons.Checked = False
             End If
-            ffdshow.Close()
         End If
+        If Not ffdshow Is Nothing Then ffdshow.Close()
+        If Not ffdshow_a Is Nothing Then ffdshow_a.Close()
     End Sub
 
     Public Sub GetHaaliTrayIconState()
