@@ -61,10 +61,10 @@ Partial Public Class frmMain
         ' other than mpeg_menc is skipped without failing.
         xmlTarget = xmlRoot("Preset-Muxer")
         If xmlTarget IsNot Nothing Then
-            ' The element must carry a Muxer attribute, because its Value is read without a check
-            ' for Nothing.
-            Select Case xmlTarget.Attributes("Muxer").Value
-                Case "mpeg_menc" : frmMPEGMuxer.LoadPreset_XMLElement(xmlTarget)
+            ' A missing Muxer attribute reads as "" and, like any other name, is skipped.
+            Select Case xmlTarget.GetAttribute("Muxer")
+                Case "mpeg_menc"
+                    If frmMPEGMuxer.LoadPreset_XMLElement(xmlTarget) = False Then Return False
             End Select
         End If
 
@@ -72,7 +72,7 @@ Partial Public Class frmMain
         If xmlTarget IsNot Nothing Then
             ' Codec names not listed here are ignored and loading carries on. The same applies to
             ' the video codec list below.
-            Select Case xmlTarget.Attributes("Codec").Value
+            Select Case xmlTarget.GetAttribute("Codec")
                 Case "libmp3lame", "mp3"
                     ' Defaults are loaded before the element, so the window starts from a known
                     ' state before the preset's values are applied.
@@ -111,7 +111,7 @@ Partial Public Class frmMain
 
         xmlTarget = xmlRoot("Preset-Codec-Video")
         If xmlTarget IsNot Nothing Then
-            Select Case xmlTarget.Attributes("Codec").Value
+            Select Case xmlTarget.GetAttribute("Codec")
                 Case "libx264"
                     frmLibx264.LoadSafeDefaults()
                     If frmLibx264.LoadPreset_XMLElement_FFCoder(xmlTarget) = False Then Return False
@@ -233,7 +233,7 @@ Partial Public Class frmMain
 
         ' When no element matches, the loop body never runs and nothing fails.
         For Each xmlTarget In xmlRoot.GetElementsByTagName("Preset-Muxer")
-            Select Case xmlTarget.Attributes("Muxer").Value
+            Select Case xmlTarget.GetAttribute("Muxer")
                 Case "mpeg_menc"
                     ' Here the muxer window is reset to defaults and its result is checked, so a
                     ' rejected muxer section stops the load.
@@ -243,7 +243,7 @@ Partial Public Class frmMain
         Next
 
         For Each xmlTarget In xmlRoot.GetElementsByTagName("Preset-Codec-Audio")
-            Select Case xmlTarget.Attributes("Codec").Value
+            Select Case xmlTarget.GetAttribute("Codec")
                 Case "libmp3lame", "mp3"
                     frmLibmp3lame.LoadSafeDefaults()
                     If frmLibmp3lame.LoadPreset_XMLElement(xmlTarget) = False Then Return False
@@ -279,7 +279,7 @@ Partial Public Class frmMain
         ' Only the libvpx and vp8 windows are reset to defaults before their element is applied in
         ' this loop.
         For Each xmlTarget In xmlRoot.GetElementsByTagName("Preset-Codec-Video")
-            Select Case xmlTarget.Attributes("Codec").Value
+            Select Case xmlTarget.GetAttribute("Codec")
                 Case "libx264"
                     If frmLibx264.LoadPreset_XMLElement_FFCoder(xmlTarget) = False Then Return False
                 Case "libxvid"
@@ -317,9 +317,8 @@ Partial Public Class frmMain
 
         For Each xmlTarget In xmlRoot.GetElementsByTagName("Preset-Subtitles")
             ' The subtitle window is chosen by the element's Mode attribute rather than by the
-            ' current encoder. disable and any unlisted mode load nothing, and the attribute must
-            ' be present.
-            Select Case xmlTarget.Attributes("Mode").Value
+            ' current encoder. disable, any unlisted mode and a missing attribute load nothing.
+            Select Case xmlTarget.GetAttribute("Mode")
                 Case "disable"
                 Case "embed"
                     If frmSubEmbed.LoadPreset_XMLElement(xmlTarget) = False Then Return False
