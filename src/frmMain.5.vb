@@ -55,7 +55,7 @@ Partial Public Class frmMain
         createFileFormat("au", "au", "AU Audio (*.au)", ".au")
         createFileFormat("flac", "flac", "FLAC Audio (*.flac)", ".flac")
         createFileFormat("mka", "matroska", "Matroska Audio (*.mka)", ".mka")
-        createFileFormat("mmf", "mmf", "MMF Audio (*.mmf)", "mmf")
+        createFileFormat("mmf", "mmf", "MMF Audio (*.mmf)", ".mmf")
         createFileFormat("mp2", "mp2", "MP2 Audio (*.mp2)", ".mp2")
         createFileFormat("mp3", "mp3", "MP3 Audio (*.mp3)", ".mp3")
         createFileFormat("m4a", "ipod", "MP4 Audio (*.m4a)", ".m4a")
