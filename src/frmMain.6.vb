@@ -327,7 +327,7 @@ Partial Public Class frmMain
                     chkKeepSubs.Checked = True
                     cmdSubConfig.Enabled = False
                     tt.SetToolTip(chkKeepSubs, "Subtitles will be added as a separate track in the output file (soft-subs)." + Chr(13) + Chr(10) + "Subtitle files must be placed in the same folder as the input file" + Chr(13) + Chr(10) + "and must have a similar file name")
-                ElseIf VideoEncoder.Name = MEnc.Name And SelectedVideoCodec <> "disable" Then
+                ElseIf VideoEncoder.Name = MEnc.Name And SelectedVideoCodec <> "disable" And SelectedVideoCodec <> "copy" Then
                     chkKeepSubs.Text = "Render Subs"
                     chkKeepSubs.Enabled = True
                     chkKeepSubs.Checked = False
