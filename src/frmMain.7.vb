@@ -299,7 +299,7 @@ Partial Public Class frmMain
         frmAF.initEncoder()
         frmVF.initEncoder()
 
-        ' Encoders with no case here, such as ivfenc, leave pAudio and pVideo as the previous
+        ' Encoders with no case here leave pAudio and pVideo as the previous
         ' encoder set them. The x264 group disables the audio panel, which matches the "disable"
         ' audio codec chosen for those encoders.
         Select Case SelectedEncoder.Name
@@ -311,7 +311,7 @@ Partial Public Class frmMain
                 pAudio.Enabled = True
                 pVideo.Enabled = True
 
-            Case "x264", "xvid_encraw", "avs2avi"
+            Case "x264", "xvid_encraw", "avs2avi", "ivfenc"
                 pAudio.Enabled = False
                 pVideo.Enabled = True
 
