@@ -376,9 +376,9 @@ Public Class frmMerge
                         Cmd = ""
 
                         Cmd &= " -i """ & dlgSaveFile.FileName & ".temp"""
-                        ' The frame rate comes from the first file's first video stream, so this
-                        ' branch needs that file to have a video stream.
-                        Cmd &= " -r " & J.SourceFile.Video(0).FrameRate.ToString
+                        ' The frame rate comes from the first file's first video stream, and is
+                        ' left out when that file has no video stream.
+                        If J.SourceFile.Video.Count > 0 Then Cmd &= " -r " & J.SourceFile.Video(0).FrameRate.ToString
 
                         Cmd &= FFmpegEncoder.FormatOptionFromFilename(dlgSaveFile.FileName)
 
