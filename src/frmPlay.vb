@@ -70,7 +70,7 @@ Public Class frmPlay
         trbVolume.Enabled = True
         trbPlayPos.Minimum = 0
         trbPlayPos.Maximum = CInt(FileToPlay.General.DurationMillis / FACTOR)
-        trbPlayPos.Value = 1
+        trbPlayPos.Value = Math.Min(1, trbPlayPos.Maximum)
         trbVolume.Value = modMain.MPlay.VolumeLevelPercent
     End Sub
 
