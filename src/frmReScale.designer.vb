@@ -86,6 +86,7 @@ Partial Class frmReScale
         Me.numHeight.Location = New System.Drawing.Point(158, 42)
         Me.numHeight.Margin = New System.Windows.Forms.Padding(3, 3, 8, 3)
         Me.numHeight.Maximum = New Decimal(New Integer() {3000, 0, 0, 0})
+        Me.numHeight.Minimum = New Decimal(New Integer() {2, 0, 0, 0})
         Me.numHeight.Name = "numHeight"
         Me.numHeight.Size = New System.Drawing.Size(100, 28)
         Me.numHeight.TabIndex = 1
