@@ -37,9 +37,9 @@ Public Module modAVS2AVI
             exp_bitrate = New Regex("")
             exp_bitrate_audio = New Regex("")
             exp_bitrate_video = New Regex("")
-            exp_file_size = New Regex("PROGRESS [0-9]+ ([0-9]+) ")
+            exp_file_size = New Regex("PROGRESS [0-9]+ [0-9]+ [0-9.]+ ([0-9]+) ")
             exp_file_size_estimated = New Regex("")
-            exp_eta = New Regex("PROGRESS [0-9]+ [0-9]+ [0-9.]+ ([0-9]+)")
+            exp_eta = New Regex("PROGRESS [0-9]+ [0-9]+ [0-9.]+ [0-9]+ [^ ]+ [^ ]+ ([0-9]+)")
 
             With m_VideoFileFormats
                 .Add("avi")
