@@ -130,10 +130,11 @@ Public Module modClasses
 				End Select
 
 				ExpectedRequiredStorage = Math.Ceiling((frmMain.TargetSize * 1024 * 1024) * (AVDeviation / 100))
-				' TargetSize is taken in mebibytes. The audio file's size is subtracted and the
-				' rest goes to video. Example: TargetSize 100 with a 10 MiB audio file gives
+				' TargetSize is taken in mebibytes. The audio file's size and the expected container
+				' overhead are subtracted and the rest goes to video. Example without overhead:
+				' TargetSize 100 with a 10 MiB audio file gives
 				' 104857600 - 10485760 = 94371840 bytes for video.
-				Dim ExpectedVideoSize As Long = (frmMain.TargetSize * 1024 * 1024) - ExpectedAudioSize
+				Dim ExpectedVideoSize As Long = (frmMain.TargetSize * 1024 * 1024) - ExpectedAudioSize - ExpectedRequiredStorage
 				' Bytes times 8 over the duration in seconds gives bits per second, and Floor
 				' keeps it at or below the exact quotient. Example: 94371840 bytes over 600000 ms
 				' is 94371840 * 8 / 600 = 1258291 bit/s.
@@ -216,6 +217,7 @@ Public Module modClasses
 		Protected m_stdoutLine As String = ""
 		Protected m_StatusLine As String = ""
 		Protected m_Log As String = ""
+		Private ReadOnly m_LogLock As New Object
 		Protected m_stdin As StreamWriter
 		Protected m_OnExitHandler As EventHandler
 
@@ -574,6 +576,7 @@ Public Module modClasses
 			m_Log = ""
 
 			' A fresh Process per run keeps the previous run's handlers off this one.
+			If Proc IsNot Nothing Then Proc.Dispose()
 			Proc = New Process
 
 			' In script mode the .cmd file holds CommandString as it is, so the text must name the
@@ -601,16 +604,14 @@ Public Module modClasses
                 m_OnExitHandler = OnExitHandler
 			End If
 			' Without caller handlers, the defaults keep the latest line and append to the log.
-			If Not StdErrLineHandler Is Nothing Then
-				AddHandler Proc.ErrorDataReceived, StdErrLineHandler
-			Else
-				AddHandler Proc.ErrorDataReceived, AddressOf Proc_ErrorDataReceived
-			End If
-			If Not StdOutLineHandler Is Nothing Then
-				AddHandler Proc.OutputDataReceived, StdOutLineHandler
-			Else
-				AddHandler Proc.OutputDataReceived, AddressOf Proc_OutputDataReceived
-			End If
+			Dim ErrLineHandler As DataReceivedEventHandler = StdErrLineHandler
+			Dim OutLineHandler As DataReceivedEventHandler = StdOutLineHandler
+			If ErrLineHandler Is Nothing Then ErrLineHandler = AddressOf Proc_ErrorDataReceived
+			If OutLineHandler Is Nothing Then OutLineHandler = AddressOf Proc_OutputDataReceived
+			' The two streams are read on separate threads. Their handlers run under one lock, so
+			' two lines are never appended to the log at the same time.
+			AddHandler Proc.ErrorDataReceived, Sub(sender, e) ReceiveLine(ErrLineHandler, sender, e)
+			AddHandler Proc.OutputDataReceived, Sub(sender, e) ReceiveLine(OutLineHandler, sender, e)
 
 			' The handlers are attached above, before the asynchronous reads begin. Those reads
 			' may only begin after Start.
@@ -639,6 +640,11 @@ Public Module modClasses
 		Public Sub RemoveOnExitHandler() Implements IEncoder.RemoveOnExitHandler
             RemoveHandler Proc.Exited, m_OnExitHandler
         End Sub
+		Private Sub ReceiveLine(ByVal Handler As DataReceivedEventHandler, ByVal sender As Object, ByVal e As DataReceivedEventArgs)
+			SyncLock m_LogLock
+				Handler(sender, e)
+			End SyncLock
+		End Sub
 		''' <summary>
 		''' Data is Nothing when the stream closes. Empty and Nothing lines are skipped, so
 		''' stderrLine keeps the last real line.
@@ -679,10 +685,10 @@ Public Module modClasses
 			Return cmd
 		End Function
 		Public Function SaveScript(ByVal ScriptText As String) As String
-            ' The script is written as ASCII, so characters outside ASCII become '?' in the .cmd
-            ' file.
+            ' The script is written in the system's OEM code page, which cmd.exe uses to read it,
+            ' so a path with characters outside ASCII stays the same.
             Dim scriptPath = IO.Path.Combine(folder_temp, getTimeStampString(Now, False, True, True, True) & ".cmd")
-			My.Computer.FileSystem.WriteAllText(scriptPath, Me.GetCMDScript(False), False, System.Text.Encoding.ASCII)
+			My.Computer.FileSystem.WriteAllText(scriptPath, Me.GetCMDScript(False), False, System.Text.Encoding.GetEncoding(System.Globalization.CultureInfo.InstalledUICulture.TextInfo.OEMCodePage))
 			Return scriptPath
 		End Function
 		''' <summary>
@@ -741,6 +747,7 @@ Public Module modClasses
 				Exit Sub
 			End If
 
+			If Proc IsNot Nothing Then Proc.Dispose()
 			Proc = New Process
 			Proc.StartInfo.Arguments = Commandline
 			Proc.StartInfo.FileName = m_ExePath
@@ -1036,9 +1043,10 @@ Public Module modClasses
 
 			' Cleanup runs only after the call, because MAPI reads the recipient and file buffers
 			' during it.
+			Dim result As Integer = m_lastError
 			Cleanup(msg)
 
-			Return m_lastError
+			Return result
 		End Function
 
 		''' <summary>
@@ -1054,7 +1062,7 @@ Public Module modClasses
 			Dim size As Integer = Marshal.SizeOf(GetType(MapiRecipDesc))
 			Dim bufferPtr As IntPtr = Marshal.AllocHGlobal(m_recipients.Count * size)
 
-			Dim ptr As Integer = CInt(bufferPtr)
+			Dim ptr As Long = bufferPtr.ToInt64()
 			For Each mapiDesc As MapiRecipDesc In m_recipients
 				Marshal.StructureToPtr(mapiDesc, CType(ptr, Global.System.IntPtr), False)
 				ptr += size
@@ -1082,7 +1090,7 @@ Public Module modClasses
 			Dim fileDesc As New MapiFileDesc()
 			' -1 leaves the attachment's place in the body text unspecified.
 			fileDesc.position = -1
-			Dim ptr As Integer = CInt(bufferPtr)
+			Dim ptr As Long = bufferPtr.ToInt64()
 
 			For Each strAttachment As String In m_attachments
 				fileDesc.name = Path.GetFileName(strAttachment)
@@ -1101,10 +1109,10 @@ Public Module modClasses
 		''' </summary>
 		Private Sub Cleanup(ByRef msg As MapiMessage)
 			Dim size As Integer = Marshal.SizeOf(GetType(MapiRecipDesc))
-			Dim ptr As Integer = 0
+			Dim ptr As Long = 0
 
 			If msg.recips <> IntPtr.Zero Then
-				ptr = CInt(msg.recips)
+				ptr = msg.recips.ToInt64()
 				For i As Integer = 0 To msg.recipCount - 1
 					Marshal.DestroyStructure(CType(ptr, Global.System.IntPtr), GetType(MapiRecipDesc))
 					ptr += size
@@ -1115,7 +1123,7 @@ Public Module modClasses
 			If msg.files <> IntPtr.Zero Then
 				size = Marshal.SizeOf(GetType(MapiFileDesc))
 
-				ptr = CInt(msg.files)
+				ptr = msg.files.ToInt64()
 				For i As Integer = 0 To msg.fileCount - 1
 					Marshal.DestroyStructure(CType(ptr, Global.System.IntPtr), GetType(MapiFileDesc))
 					ptr += size
