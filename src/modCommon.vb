@@ -12,7 +12,7 @@ Module modCommon
   Private Declare Function timeGetTime Lib "winmm.dll" () As Integer
   Private Declare Function OpenProcess Lib "kernel32" (ByVal dwDesiredAccess As Integer, ByVal bInheritHandle As Integer, ByVal dwProcessId As Integer) As Integer
   Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
-  Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
+  Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As IntPtr)
 
 #Region "Public Declarations"
 
@@ -61,9 +61,9 @@ Module modCommon
   Public Sub ShowDesktop()
     ' Pressing the Windows key, then M, then releasing the Windows key sends the Win+M shortcut.
     ' Asc("M") is 77, which is also the virtual-key code of the M key.
-    keybd_event(VK_LWIN, 0, 0, 0)
-    keybd_event(Asc("M"), 0, 0, 0)
-    keybd_event(VK_LWIN, 0, KEYEVENTF_KEYUP, 0)
+    keybd_event(VK_LWIN, 0, 0, IntPtr.Zero)
+    keybd_event(Asc("M"), 0, 0, IntPtr.Zero)
+    keybd_event(VK_LWIN, 0, KEYEVENTF_KEYUP, IntPtr.Zero)
   End Sub
 
 #End Region
@@ -165,21 +165,21 @@ Module modCommon
     Dim fmtline As String = ""
     If ShowDate Then
       If ShowMillis Then
-        ' hh is the 12-hour clock with no AM/PM marker, so 13:05 and 01:05 both print 01.
-        fmtline = "yyyy-MM-dd hh:mm:ss.fff"
+        ' HH is the 24-hour clock, so 13:05 and 01:05 print 13 and 01.
+        fmtline = "yyyy-MM-dd HH:mm:ss.fff"
       Else
-        fmtline = "yyyy-MM-dd hh:mm:ss"
+        fmtline = "yyyy-MM-dd HH:mm:ss"
       End If
     Else
       If ShowMillis Then
-        fmtline = "hh:mm:ss.fff"
+        fmtline = "HH:mm:ss.fff"
       Else
-        fmtline = "hh:mm:ss"
+        fmtline = "HH:mm:ss"
       End If
     End If
     If PathSafe Then
       ' The separators are swapped in the format itself, and custom formats copy '-' literally:
-      ' "hh-mm-ss-fff" gives 03-07-09-250.
+      ' "HH-mm-ss-fff" gives 03-07-09-250.
       fmtline = fmtline.Replace(":", "-").Replace(".", "-")
     End If
     If AddBrackets Then
@@ -261,7 +261,7 @@ Module modCommon
   ''' <returns>Timespan string e.g. 00:00:00.000</returns>
   Public Function getStringFromSeconds(ByVal Seconds As Integer, Optional ByVal Accurate As Boolean = False) As String
     If Accurate Then
-      Return TimeSpan.FromSeconds(Seconds).ToString & "." & (Seconds Mod 1000).ToString("000")
+      Return TimeSpan.FromSeconds(Seconds).ToString & ".000"
     Else
       Return TimeSpan.FromSeconds(Seconds).ToString
     End If
@@ -502,13 +502,14 @@ Module modCommon
       .RedirectStandardOutput = True
     End With
     cmd.Start()
+    Dim output As String = cmd.StandardOutput.ReadToEnd
     ' DoEvents runs queued UI messages during the wait, so event handlers can re-enter.
-    ' Redirection needs UseShellExecute False. Output is read only after the process has exited.
+    ' Redirection needs UseShellExecute False. Output is read to its end before the wait.
     Do
       System.Windows.Forms.Application.DoEvents()
     Loop Until cmd.HasExited
     cmd.WaitForExit()
-    Return cmd.StandardOutput.ReadToEnd
+    Return output
   End Function
 
   Public Function ExecuteAndCaptureConsoleError(ByVal FileName As String, ByVal Arguments As String) As String
@@ -521,11 +522,12 @@ Module modCommon
       .RedirectStandardError = True
     End With
     cmd.Start()
+    Dim errorText As String = cmd.StandardError.ReadToEnd
     Do
       System.Windows.Forms.Application.DoEvents()
     Loop Until cmd.HasExited
     cmd.WaitForExit()
-    Return cmd.StandardError.ReadToEnd
+    Return errorText
   End Function
 
 
@@ -593,12 +595,13 @@ Module modCommon
   ''' <param name="X">Number of seconds to waste</param>
   Public Sub WasteTime(ByVal X As Double)
     Dim StartTime As Double, StopTime As Double
-    ' Timer counts seconds since midnight. Sleep(100) keeps the CPU idle between DoEvents calls,
+    ' A Stopwatch measures the elapsed seconds. Sleep(100) keeps the CPU idle between DoEvents calls,
     ' so the wait can run about 100 ms long. X of zero or less returns at once.
-    Dim t As Double = Microsoft.VisualBasic.Timer()
+    Dim sw As Stopwatch = Stopwatch.StartNew()
+    Dim t As Double = sw.Elapsed.TotalSeconds
     StartTime = t
     StopTime = StartTime + X
-    While (Microsoft.VisualBasic.Timer() < StopTime)
+    While (sw.Elapsed.TotalSeconds < StopTime)
       Application.DoEvents()
       Sleep(100)
     End While
@@ -870,12 +873,12 @@ Module modCommon
 
   Public Function XMLDecodeString(ByVal txt As String) As String
     Dim orig As String = txt
-    txt = txt.Replace("&amp;", "&")
     txt = txt.Replace("&lt;", "<")
     txt = txt.Replace("&gt;", ">")
     txt = txt.Replace("&quot;", """")
     txt = txt.Replace("&apos;", "'")
     txt = txt.Replace("&#37;", "%")
+    txt = txt.Replace("&amp;", "&")
     Return txt
   End Function
 #End Region
@@ -903,9 +906,9 @@ Module modCommon
 
     Dim new_node As XmlNode = o_doc.CreateElement(new_name)
     parent.AppendChild(new_node)
-    ' The value is parsed as markup: "a &amp; b" is stored as the text "a & b", and an unescaped
-    ' "<" throws XmlException.
-    If new_value IsNot Nothing Then new_node.InnerXml = new_value
+    ' The value is stored as plain text: "a & b" is kept as written and escaped when the
+    ' document is saved.
+    If new_value IsNot Nothing Then new_node.InnerText = new_value
     Return new_node
   End Function
 
