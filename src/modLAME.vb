@@ -91,9 +91,9 @@ Public Module modLAME
 
         Public Overloads Sub ErrorDataReceived(ByVal sender As Object, ByVal e As System.Diagnostics.DataReceivedEventArgs)
             If Not String.IsNullOrEmpty(e.Data) Then
-                ' Lines containing "time=" only update the status line and are kept out of the
-                ' log, so repeated progress lines do not grow it.
-                If e.Data.Contains("time=") Then
+                ' Lines containing "time=" or a percent value only update the status line and are
+                ' kept out of the log, so repeated progress lines do not grow it.
+                If e.Data.Contains("time=") OrElse exp_progress_percent.IsMatch(e.Data) Then
                     Me.m_stderrLine = e.Data
                     Me.m_StatusLine = e.Data
                 Else
