@@ -238,9 +238,8 @@ Public Module modMEncoder
 
         Sub RunVFW2MEnc(codecFileName As String, configFileName As String)
             Dim myCmd As New Process
-            ' The codec path is absolute but the config path is relative, so it resolves against
-            ' the working directory this process passes on.
-            myCmd.StartInfo.Arguments = "-d """ & Path.Combine(CodecsFolder, codecFileName) & """ -s """ & Path.Combine("config", configFileName) & """"
+            ' The codec and config paths are both absolute, under the mencoder folder.
+            myCmd.StartInfo.Arguments = "-d """ & Path.Combine(CodecsFolder, codecFileName) & """ -s """ & Path.Combine(ConfigFolder, configFileName) & """"
 
             myCmd.StartInfo.FileName = m_VFW2MEncTool
 
@@ -257,6 +256,7 @@ Public Module modMEncoder
                 ' return until vfw2menc exits.
                 Application.DoEvents()
             Loop Until myCmd.HasExited
+            myCmd.Dispose()
         End Sub
 
         Public Sub EncodeFile(Source As String, SourceOptions As String, Target As String, TargetOptions As String, Optional ByRef StatusLabel As Label = Nothing)
@@ -293,7 +293,7 @@ Public Module modMEncoder
             Dim options As String = ""
 
             'add options for the container format
-            Select Case IO.Path.GetExtension(file)
+            Select Case IO.Path.GetExtension(file).ToLowerInvariant()
                 ' .wmv files are written through the asf format.
                 Case ".asf", ".wmv"
                     options += " -of lavf -lavfopts format=asf"
