@@ -94,7 +94,7 @@ Public Module modMain
         x64_dll_backup = False
 
         'Check the type of OS
-        If My.Computer.Info.OSPlatform.ToString().Contains("64") Then
+        If IntPtr.Size = 8 Then
             os_x64 = True
         End If
 
@@ -416,8 +416,8 @@ Public Module modMain
         avisynthFile = Path.Combine(refJob.ProjectFolder, refJob.JobName & suffix & ".avs")
         gscriptFile = Path.ChangeExtension(avisynthFile, ".avsi")
 
-        ' Encoding.ASCII writes any non-ASCII character, such as one in a file path, as "?".
-        My.Computer.FileSystem.WriteAllText(gscriptFile, script, False, Encoding.ASCII)
+        ' Encoding.Default writes the script in the system ANSI code page.
+        My.Computer.FileSystem.WriteAllText(gscriptFile, script, False, Encoding.Default)
 
         Dim gscript As String = ""
         ' The wrapper imports the .avsi by bare file name. Any script error is turned into a
@@ -441,15 +441,16 @@ Public Module modMain
     ''' The family name must match exactly, including case.
     ''' </summary>
     Public Function IsFontInstalled(ByVal FontName As String) As Boolean
-        Dim installedFonts As New System.Drawing.Text.InstalledFontCollection
-        Dim fontFamilies As System.Drawing.FontFamily() = installedFonts.Families
-        Dim font As System.Drawing.FontFamily
+        Using installedFonts As New System.Drawing.Text.InstalledFontCollection
+            Dim fontFamilies As System.Drawing.FontFamily() = installedFonts.Families
+            Dim font As System.Drawing.FontFamily
 
-        For Each font In fontFamilies
-            If font.Name = FontName Then
-                Return True
-            End If
-        Next
+            For Each font In fontFamilies
+                If font.Name = FontName Then
+                    Return True
+                End If
+            Next
+        End Using
 
         Return False
     End Function
@@ -558,17 +559,17 @@ Public Module modMain
                 ' The empty placeholder makes the folder show a submenu arrow. Its real contents
                 ' are built when it opens, because every opening clears the list and rebuilds it.
                 newItem.DropDownItems.Add(New ToolStripMenuItem())
-            End If
 
-            'Limited functionality to display no more than 30
-            If itemCount Mod 30 = 0 Then
-                menu.DropDownItems.Add(New ToolStripSeparator())
-                newItem = New ToolStripMenuItem()
-                newItem.Text = "More"
-                menu.DropDownItems.Add(newItem)
-                ' Later entries go into the "More" submenu. It is filled right here and has no
-                ' opening handler of its own.
-                menu = newItem
+                'Limited functionality to display no more than 30
+                If itemCount Mod 30 = 0 Then
+                    menu.DropDownItems.Add(New ToolStripSeparator())
+                    newItem = New ToolStripMenuItem()
+                    newItem.Text = "More"
+                    menu.DropDownItems.Add(newItem)
+                    ' Later entries go into the "More" submenu. It is filled right here and has no
+                    ' opening handler of its own.
+                    menu = newItem
+                End If
             End If
         Next
 
@@ -581,15 +582,15 @@ Public Module modMain
                 menu.DropDownItems.Add(newItem)
                 AddHandler newItem.Click, data.ClickHandler
                 itemCount += 1
-            End If
 
-            'Limited functionality to display no more than 30
-            If itemCount Mod 30 = 0 Then
-                menu.DropDownItems.Add(New ToolStripSeparator())
-                newItem = New ToolStripMenuItem()
-                newItem.Text = "More"
-                menu.DropDownItems.Add(newItem)
-                menu = newItem
+                'Limited functionality to display no more than 30
+                If itemCount Mod 30 = 0 Then
+                    menu.DropDownItems.Add(New ToolStripSeparator())
+                    newItem = New ToolStripMenuItem()
+                    newItem.Text = "More"
+                    menu.DropDownItems.Add(newItem)
+                    menu = newItem
+                End If
             End If
         Next
     End Sub
@@ -651,6 +652,11 @@ Public Module modMain
         Console.WriteLine(subregistryE.GetValue("Identifier"))
         Console.WriteLine(subregistryE.GetValue("~Mhz") & "MHz")
         SysInfo &= "CPU             : " & subregistryE.GetValue("ProcessorNameString").ToString & " (" & subregistryE.GetValue("~Mhz").ToString & "MHz)" & vbNewLine
+        subregistryE.Close()
+        subregistryD.Close()
+        subregistryC.Close()
+        subregistryB.Close()
+        subregistryA.Close()
 
         SysInfo &= "Avisynth        : " & AvisynthIsInstalled.ToString & vbNewLine
         SysInfo &= "FFDShow         : " & frmMain.CheckIfFFShowIsInstalled.ToString & vbNewLine
