@@ -340,6 +340,7 @@ Public Module modMediaInfo
                             u_allStreams.Add(stream)
                             stream.StreamIndex = streamNumber
                             stream.StreamTypeIndex = dataIndex
+                            exp = New Regex("^.*Data:([ A-Za-z0-9._]+)") : matches = exp.Matches(rowText)
                             If matches.Count > 0 Then value = matches(0).ToString : value = exp.Replace(value, "$1").Trim : stream.Properties.Add("Codec ID", value.Trim)
 
                         Case "video"
@@ -777,6 +778,7 @@ Public Module modMediaInfo
             Me.Image.Clear()
             Me.Menu.Clear()
             Me.Chapters.Clear()
+            Me.Data.Clear()
             Me.Info_Text = ""
             Me.Info_HTML = ""
         End Sub
@@ -844,7 +846,7 @@ Public Module modMediaInfo
             For Each key As String In dict.Keys
                 alternator = Not alternator
                 If alternator Then s += "<tr class='odd'>" Else s += "<tr>"
-                s += "<td nowrap>" & key & "</td><td>" & dict(key).ToString & "</td>" & vbCrLf
+                s += "<td nowrap>" & System.Net.WebUtility.HtmlEncode(key) & "</td><td>" & System.Net.WebUtility.HtmlEncode(dict(key).ToString) & "</td>" & vbCrLf
                 s += "</tr>"
             Next
             s += "</tbody>" & vbCrLf
@@ -861,7 +863,7 @@ Public Module modMediaInfo
                     For Each key As String In dict.Keys
                         alternator = Not alternator
                         If alternator Then s += "<tr class='odd'>" Else s += "<tr>"
-                        s += "<td nowrap>" & key & "</td><td>" & dict(key).ToString & "</td>" & vbCrLf
+                        s += "<td nowrap>" & System.Net.WebUtility.HtmlEncode(key) & "</td><td>" & System.Net.WebUtility.HtmlEncode(dict(key).ToString) & "</td>" & vbCrLf
                         s += "</tr>"
                     Next
                     s += "</tbody>" & vbCrLf
@@ -1035,7 +1037,7 @@ Public Module modMediaInfo
         Public ReadOnly Property StreamSize() As Long
             Get
                 Dim textValue As String = Nothing
-                If Properties.TryGetValue("StreamSize", textValue) Then
+                If Properties.TryGetValue("Stream size", textValue) Then
                     Dim x As Long = 0
                     If textValue.Contains(" KiB") Then
                         x = CType(textValue.Replace(" KiB", "").Replace(" ", "").Replace(",", "").Trim, Double) * 1024
