@@ -25,12 +25,12 @@ Public Module modNirCMD
             Me.Execute("cmdwait 500 monitor on", True, True)
         End Sub
         Public Sub Connect(ByVal ConnectionName As String)
-            ' The name is appended unquoted, so a name with spaces reaches nircmd as several
-            ' arguments.
-            Me.Execute("rasdial " & ConnectionName, True, True)
+            ' The name is quoted, so a name with spaces reaches nircmd as one
+            ' argument.
+            Me.Execute("rasdial """ & ConnectionName & """", True, True)
         End Sub
         Public Sub DisConnect(ByVal ConnectionName As String)
-            Me.Execute("rashangup " & ConnectionName, True, True)
+            Me.Execute("rashangup """ & ConnectionName & """", True, True)
         End Sub
 
         Public Sub LogOff()
