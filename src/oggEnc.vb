@@ -77,7 +77,7 @@ Public Module modOggEnc
                     Me.m_StatusLine = e.Data
                     Me.m_Log += vbCrLf & e.Data
                 Else
-                    Me.m_stdoutLine = e.Data
+                    Me.m_stderrLine = e.Data
                     Me.m_Log += vbCrLf & e.Data
                 End If
             End If
