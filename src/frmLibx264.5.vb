@@ -239,6 +239,11 @@ Partial Public Class frmLibx264
         End If
 
 
+        If xmlPresetRoot.Item("Name") Is Nothing Then
+            MsgLog &= "This MeGUI x264 preset file is not valid!" & vbNewLine
+            MsgLog &= "<Name> element is missing!" & vbNewLine
+            Return False
+        End If
         presetName = xmlPresetRoot.Item("Name").InnerText
 
         xmlPresetSettings = xmlPresetRoot.Item("Settings")
