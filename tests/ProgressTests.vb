@@ -78,6 +78,16 @@ Public Class ProgressTests
     End Sub
 
     <Fact>
+    Public Sub AutomaticFLACBesideX264IsMuxedWithTheVideo()
+        ' The two streams come from two tools, so each goes to its own file and mkvmerge joins them.
+        Dim j As Job = RunJobs(Program.Clip("progress.avi"), False, "auto", "mkv", "libx264", "flac")
+        Assert.Equal("done", j.JobStatus)
+        Dim p = Process.Start(New ProcessStartInfo("ffprobe", "-v error -show_entries stream=codec_name -of csv=p=0 """ & j.TargetFile.q & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Assert.Equal({"flac", "h264"}, p.StandardOutput.ReadToEnd.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).OrderBy(Function(c) c).ToArray())
+        p.WaitForExit()
+    End Sub
+
+    <Fact>
     Public Sub StartAfterARunWithoutTasksRunsAgain()
         ' An audio file gets no task with a video codec selected. Each such run must close the window.
         For i As Integer = 1 To 2
