@@ -112,7 +112,7 @@ Public Class frmDuration
             ' Despite its name, this holds the end point in milliseconds; the clip length is
             ' worked out below as end minus start.
             Duration = getMillisFromString(txtEndPos.Text)
-            src = j.SourceFile.q
+            src = j.SourceFile.FullPath
             dst = IO.Path.Combine(j.ProjectFolder, "temp.avi")
 
             'Trim with mencoder

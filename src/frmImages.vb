@@ -34,7 +34,7 @@ Public Class frmImages
 
     Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOK.Click
         createDirectory(txtFolder.Text)
-        FFmpegEncoder.SaveImages(frmMain.SelectedJob.SourceFile.q, numRate.Value, CInt(numMaximum.Value), txtStart.Text, txtEnd.Text, cmbFormat.Text, txtSize.Text, txtBaseName.Text, txtFolder.Text)
+        FFmpegEncoder.SaveImages(frmMain.SelectedJob.SourceFile.FullPath, numRate.Value, CInt(numMaximum.Value), txtStart.Text, txtEnd.Text, cmbFormat.Text, txtSize.Text, txtBaseName.Text, txtFolder.Text)
         Me.Close()
     End Sub
 

@@ -100,7 +100,7 @@ Public Class frmIndex
     ''' </summary>
     Private Function AddJob(ByVal j As Job) As Boolean
         If Not j.SourceFile.InfoAvailable Then
-            Unsupported &= j.SourceFile.q & vbCrLf
+            Unsupported &= j.SourceFile.FullPath & vbCrLf
             j.DeleteProjectFolder()
             Return False
         End If
@@ -131,9 +131,9 @@ Public Class frmIndex
     ''' </summary>
     Private Sub IndexFile(ByVal m As MediaFile)
         If Not AvisynthIsInstalled OrElse Not FFIndexTool.IsAvailable OrElse m.Video.Count = 0 Then Exit Sub
-        Dim indexFile As String = m.q & ".ffindex"
+        Dim indexFile As String = m.FullPath & ".ffindex"
         If My.Computer.FileSystem.FileExists(indexFile) Then Exit Sub
-        FFIndexTool.Execute("-t -1 """ & m.q & """ """ & indexFile & """", False)
+        FFIndexTool.Execute("-t -1 """ & m.FullPath & """ """ & indexFile & """", False)
         Do While FFIndexTool.IsRunning
             If FFIndexTool.Status_ProgressPercent <> "" Then lblStatus.Text = "Indexing... " & FFIndexTool.Status_ProgressPercent & "%"
             My.Application.DoEvents()
@@ -151,7 +151,7 @@ Public Class frmIndex
         Try
             Dim thumbFile As String = Path.Combine(j.ProjectFolder, "thumb.jpg")
             Dim size As Size = frmMain.imglThumbs.ImageSize
-            FFmpegEncoder.Execute("-ss " & (j.SourceFile.General.DurationMillis / 10000).ToString(CULTURE_EN_US) & " -i """ & j.SourceFile.q & """ -an -vframes 1 -s " & size.Width.ToString & "x" & size.Height.ToString & " -y """ & thumbFile & """", False)
+            FFmpegEncoder.Execute("-ss " & (j.SourceFile.General.DurationMillis / 10000).ToString(CULTURE_EN_US) & " -i """ & j.SourceFile.FullPath & """ -an -vframes 1 -s " & size.Width.ToString & "x" & size.Height.ToString & " -y """ & thumbFile & """", False)
             Do While FFmpegEncoder.IsRunning
                 My.Application.DoEvents()
                 Threading.Thread.Sleep(50)

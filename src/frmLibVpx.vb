@@ -18,7 +18,7 @@ Public Class frmLibVpx
         If cmbEndUsage.Text = "cq" Then s &= " --cq-level=" & numCQLevel.Value.ToString
         s &= " --kf-max-dist=" & numKeyInt.Value.ToString
         If chkTwoPass.Checked Then
-            Dim LogFN As String = j.TargetFile.q & ".fpf"
+            Dim LogFN As String = j.TargetFile.FullPath & ".fpf"
             j.PassLogFiles.Add(LogFN)
             s &= " --passes=2 --pass=" & PassNumber.ToString & " --fpf=""" & LogFN & """"
         Else

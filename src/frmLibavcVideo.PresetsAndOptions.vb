@@ -446,7 +446,7 @@ Partial Public Class frmLibavcVideo
             End Select
         End If
         If TwoPass Then
-            Dim LogFN As String = j.TargetFile.q
+            Dim LogFN As String = j.TargetFile.FullPath
             j.PassLogFiles.Add(LogFN & "-0.log")
             s &= " -pass " & PassNumber.ToString & " -passlogfile """ & LogFN & """"
         End If

@@ -34,7 +34,7 @@ Partial Public Class frmLibx264
         ' Each call appends this pass log name to j.PassLogFiles, so the two passes of one job add
         ' the same name twice. PassNumber is ignored unless TwoPass is set.
         If TwoPass Then
-            Dim LogFN As String = j.TargetFile.q & ".log"
+            Dim LogFN As String = j.TargetFile.FullPath & ".log"
             j.PassLogFiles.Add(LogFN)
             s &= " --stats """ & LogFN & """"
             If PassNumber = 1 Then

@@ -495,7 +495,7 @@ Partial Public Class frmLibxvid
 		s &= " -threads " & frmOptions.GetThreadCount_Xvid.ToString
 
 		If TwoPass Then
-			Dim LogFN As String = j.TargetFile.q
+			Dim LogFN As String = j.TargetFile.FullPath
 			j.PassLogFiles.Add(LogFN & "-0.log")
 			s &= " -pass " & PassNumber.ToString & " -passlogfile """ & LogFN & """"
 		End If

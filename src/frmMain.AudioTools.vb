@@ -26,8 +26,8 @@ Partial Public Class frmMain
         Dim strInputDecoderUsed As String = ""
 
         'Build input and output file arguments
-        Dim strSourceOpt As String = " """ & j.InputFile.q & """"
-        Dim strTargetOpt As String = " """ & TargetFile.q & """"
+        Dim strSourceOpt As String = " """ & j.InputFile.FullPath & """"
+        Dim strTargetOpt As String = " """ & TargetFile.FullPath & """"
 
 
         'query input filetype => create pipe with decoder and our quantized input file if necessary
@@ -70,7 +70,7 @@ Partial Public Class frmMain
         Dim strCmdLine As String = ""
 
         'Build input and output file arguments
-        Dim strSourceOpt As String = " """ & j.SourceFile.q & """"
+        Dim strSourceOpt As String = " """ & j.SourceFile.FullPath & """"
         ' targetFile is a plain path and is quoted directly.
         Dim strTargetOpt As String = " """ & targetFile & """"
 
@@ -98,8 +98,8 @@ Partial Public Class frmMain
         Dim strInputDecoderUsed As String = ""
 
         'Build input and output file arguments
-        Dim strSourceOpt As String = " """ & j.InputFile.q & """"
-        Dim strTargetOpt As String = " """ & TargetFile.q & """"
+        Dim strSourceOpt As String = " """ & j.InputFile.FullPath & """"
+        Dim strTargetOpt As String = " """ & TargetFile.FullPath & """"
 
 
         'query input filetype => create pipe with decoder and our quantized input file if necessary
@@ -136,7 +136,7 @@ Partial Public Class frmMain
         Dim strCmdLine As String = ""
 
         'Build input and output file arguments
-        Dim strSourceOpt As String = " """ & j.SourceFile.q & """"
+        Dim strSourceOpt As String = " """ & j.SourceFile.FullPath & """"
         Dim strTargetOpt As String = " """ & targetFile & """"
 
         'use ffmpeg to dump audio and generate a pipe
@@ -165,8 +165,8 @@ Partial Public Class frmMain
         Dim strInputDecoderUsed As String = ""
 
         'Build input and output file arguments
-        Dim strSourceOpt As String = " """ & j.InputFile.q & """"
-        Dim strTargetOpt As String = " """ & TargetFile.q & """"
+        Dim strSourceOpt As String = " """ & j.InputFile.FullPath & """"
+        Dim strTargetOpt As String = " """ & TargetFile.FullPath & """"
 
 
         'query input filetype => create pipe with decoder and our quantized input file if necessary
@@ -215,8 +215,8 @@ Partial Public Class frmMain
         ' that the decoding task writes.
         Dim DecodeAvs As Boolean = Not j.IsWAV
         WorkFile = IO.Path.Combine(j.ProjectFolder, "temp.wav")
-        If DecodeAvs Then strSourceOpt = " """ & WorkFile & """" Else strSourceOpt = " """ & j.SourceFile.q & """"
-        strTargetOpt = " """ & TargetFile.q & """"
+        If DecodeAvs Then strSourceOpt = " """ & WorkFile & """" Else strSourceOpt = " """ & j.SourceFile.FullPath & """"
+        strTargetOpt = " """ & TargetFile.FullPath & """"
 
         strCmdLine &= """" & FLACEnc.ExePath & """"
         strCmdLine &= frmFLAC.FLACOptions
@@ -248,8 +248,8 @@ Partial Public Class frmMain
         Dim strInputDecoderUsed As String = ""
 
         'Build input and output file arguments
-        Dim strSourceOpt As String = " """ & j.InputFile.q & """"
-        Dim strTargetOpt As String = " """ & TargetFile.q & """"
+        Dim strSourceOpt As String = " """ & j.InputFile.FullPath & """"
+        Dim strTargetOpt As String = " """ & TargetFile.FullPath & """"
 
 
         'query input filetype => create pipe with decoder and our quantized input file if necessary
@@ -294,8 +294,8 @@ Partial Public Class frmMain
 
         Dim DecodeAvs As Boolean = Not j.IsWAV
         WorkFile = IO.Path.Combine(j.ProjectFolder, "temp.wav")
-        If DecodeAvs Then strSourceOpt = " """ & WorkFile & """" Else strSourceOpt = " """ & j.SourceFile.q & """"
-        strTargetOpt = " """ & TargetFile.q & """"
+        If DecodeAvs Then strSourceOpt = " """ & WorkFile & """" Else strSourceOpt = " """ & j.SourceFile.FullPath & """"
+        strTargetOpt = " """ & TargetFile.FullPath & """"
 
         strCmdLine &= """" & APEEnc.ExePath & """"
         strCmdLine &= strSourceOpt
@@ -320,8 +320,8 @@ Partial Public Class frmMain
 
         Dim DecodeAvs As Boolean = Not j.IsWAV
         WorkFile = IO.Path.Combine(j.ProjectFolder, "temp.wav")
-        If DecodeAvs Then strSourceOpt = " """ & WorkFile & """" Else strSourceOpt = " """ & j.SourceFile.q & """"
-        strTargetOpt = " """ & TargetFile.q & """"
+        If DecodeAvs Then strSourceOpt = " """ & WorkFile & """" Else strSourceOpt = " """ & j.SourceFile.FullPath & """"
+        strTargetOpt = " """ & TargetFile.FullPath & """"
 
         strCmdLine &= """" & TTAEnc.ExePath & """"
         ' -e selects encoding; the source comes before -o and the target.
@@ -341,8 +341,8 @@ Partial Public Class frmMain
     ''' </summary>
     Public Function ShortenOptions(ByRef j As Job, ByVal TargetFile As modMediaInfo.MediaFile) As String
         Dim WorkFile As String = IO.Path.Combine(j.ProjectFolder, "temp.wav")
-        If j.IsWAV Then WorkFile = j.SourceFile.q
-        Return """" & ShortenEnc.ExePath & """ """ & WorkFile & """ """ & TargetFile.q & """"
+        If j.IsWAV Then WorkFile = j.SourceFile.FullPath
+        Return """" & ShortenEnc.ExePath & """ """ & WorkFile & """ """ & TargetFile.FullPath & """"
     End Function
 
     ''' <summary>
@@ -355,8 +355,8 @@ Partial Public Class frmMain
         Dim strInputDecoderUsed As String = ""
 
         'Build input and output file arguments
-        Dim strSourceOpt As String = " """ & j.InputFile.q & """"
-        Dim strTargetOpt As String = " """ & TargetFile.q & """"
+        Dim strSourceOpt As String = " """ & j.InputFile.FullPath & """"
+        Dim strTargetOpt As String = " """ & TargetFile.FullPath & """"
 
 
         'query input filetype => create pipe with decoder and our quantized input file if necessary
@@ -393,8 +393,8 @@ Partial Public Class frmMain
         Dim strInputDecoderUsed As String = ""
 
         'Build input and output file arguments
-        Dim strSourceOpt As String = " """ & j.InputFile.q & """"
-        Dim strTargetOpt As String = " """ & TargetFile.q & """"
+        Dim strSourceOpt As String = " """ & j.InputFile.FullPath & """"
+        Dim strTargetOpt As String = " """ & TargetFile.FullPath & """"
 
 
         'query input filetype => create pipe with decoder and our quantized input file if necessary
@@ -434,11 +434,11 @@ Partial Public Class frmMain
         Dim strCmdLine As String = ""
         Dim strSourceOpt As String = ""
         ' The output switch goes before all inputs.
-        Dim strTargetOpt As String = " -o """ & j.TargetFile.q & """"
+        Dim strTargetOpt As String = " -o """ & j.TargetFile.FullPath & """"
 
         If remuxOriginal = True Then
             '** Add audio/video
-            strSourceOpt &= " """ & j.SourceFile.q & """"
+            strSourceOpt &= " """ & j.SourceFile.FullPath & """"
 
             '** Add all subtitles
             If j.SubtitleFileSRT <> "" Then strSourceOpt &= " """ & j.SubtitleFileSRT & """"
@@ -450,7 +450,7 @@ Partial Public Class frmMain
             If modMain.SelectedAudioCodec = "copy" And modMain.SelectedVideoCodec = "copy" Then
                 ' When both codecs are "copy" nothing was encoded, so the source file is muxed as
                 ' is and the encoded-file branch is skipped.
-                strSourceOpt &= " """ & j.SourceFile.q & """"
+                strSourceOpt &= " """ & j.SourceFile.FullPath & """"
             Else
                 '** Add video
                 If j.TargetVideoFile IsNot Nothing Then
@@ -460,7 +460,7 @@ Partial Public Class frmMain
                     If frmOptions.chkMKVMergeNoCompression.Checked = True Then strSourceOpt &= " --compression -1:none"
                     ' --no-audio keeps only video from the encoded video file, so the audio comes
                     ' solely from TargetAudioFile.
-                    strSourceOpt &= " --no-audio """ & j.TargetVideoFile.q & """"
+                    strSourceOpt &= " --no-audio """ & j.TargetVideoFile.FullPath & """"
                 End If
 
                 '** Add audio
@@ -468,7 +468,7 @@ Partial Public Class frmMain
                     If frmOptions.chkMKVMergeNoCompression.Checked = True Then strSourceOpt &= " --compression -1:none"
                     ' --no-video keeps only audio from the encoded audio file, so no second video
                     ' track is muxed.
-                    strSourceOpt &= " --no-video """ & j.TargetAudioFile.q & """"
+                    strSourceOpt &= " --no-video """ & j.TargetAudioFile.FullPath & """"
                 End If
             End If
 
@@ -511,14 +511,14 @@ Partial Public Class frmMain
         'Init vars
         Dim strCmdLine As String = ""
         Dim strSourceOpt As String = ""
-        Dim strTargetOpt As String = " """ & j.TargetFile.q & """"
+        Dim strTargetOpt As String = " """ & j.TargetFile.FullPath & """"
 
 
         '** Add video
-        If j.TargetVideoFile IsNot Nothing Then strSourceOpt &= " -add """ & j.TargetVideoFile.q & """"
+        If j.TargetVideoFile IsNot Nothing Then strSourceOpt &= " -add """ & j.TargetVideoFile.FullPath & """"
 
         '** Add audio
-        If j.TargetAudioFile IsNot Nothing Then strSourceOpt &= " -add """ & j.TargetAudioFile.q & """"
+        If j.TargetAudioFile IsNot Nothing Then strSourceOpt &= " -add """ & j.TargetAudioFile.FullPath & """"
 
         'create commandline
         strCmdLine &= """" & MP4BoxEnc.ExePath & """"

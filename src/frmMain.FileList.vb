@@ -567,7 +567,7 @@ Partial Public Class frmMain
                 ' External audio files are listed after the embedded tracks. One of them is
                 ' checked only when no embedded stream is selected.
                 For Each audiofile As MediaFile In SelectedJob.AudioFiles
-                    menuitem = DirectCast(miAudioTrack.DropDownItems.Add(Path.GetFileName(audiofile.q)), ToolStripMenuItem)
+                    menuitem = DirectCast(miAudioTrack.DropDownItems.Add(Path.GetFileName(audiofile.FullPath)), ToolStripMenuItem)
                     menuitem.Tag = audiofile
                     menuitem.CheckOnClick = True
                     AddHandler menuitem.Click, AddressOf SelectAudioFile

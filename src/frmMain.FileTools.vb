@@ -86,7 +86,7 @@ Partial Public Class frmMain
                 Case 1 ' mka
                     ' The -an -vn switches keep ffmpeg from taking default streams into the
                     ' output. Only the stream mapped by index is added, as a copy.
-                    sArguments = "-i """ & SelectedJob.SourceFile.q & """ -f matroska -an -vn -y """ & dlgSaveFile.FileName & """ -acodec copy -newaudio -map 0:" & StreamInfo.StreamIndex.ToString
+                    sArguments = "-i """ & SelectedJob.SourceFile.FullPath & """ -f matroska -an -vn -y """ & dlgSaveFile.FileName & """ -acodec copy -newaudio -map 0:" & StreamInfo.StreamIndex.ToString
                     SelectedJob.TaskList.Add(New Task("ffmpeg", sArguments, False, ""))
                 Case 2, 3, 4, 5, 6, 7 ' them formats
                     FFmpegOptions_DumpAudioStream(SelectedJob, dlgSaveFile.FileName, StreamInfo.StreamIndex.ToString, True)
@@ -137,11 +137,11 @@ Partial Public Class frmMain
             Select Case dlgSaveFile.FilterIndex
                 Case 1 'huffyuv
                     sApp = "ffmpeg"
-                    sArguments = "-i """ & SelectedJob.SourceFile.q & """ -f avi -an -vn -y """ & dlgSaveFile.FileName & """ -vcodec huffyuv -newvideo -map 0:" & StreamInfo.StreamIndex.ToString
+                    sArguments = "-i """ & SelectedJob.SourceFile.FullPath & """ -f avi -an -vn -y """ & dlgSaveFile.FileName & """ -vcodec huffyuv -newvideo -map 0:" & StreamInfo.StreamIndex.ToString
                     SelectedJob.TaskList.Add(New Task(sApp, sArguments, False, sTitle))
                 Case 2 ' mencoder stream copy
                     sApp = "mencoder"
-                    sArguments = "-nosound """ & SelectedJob.SourceFile.q & """" & Opts & " -of avi -ovc copy -o """ & dlgSaveFile.FileName & """"
+                    sArguments = "-nosound """ & SelectedJob.SourceFile.FullPath & """" & Opts & " -of avi -ovc copy -o """ & dlgSaveFile.FileName & """"
                     SelectedJob.TaskList.Add(New Task(sApp, sArguments, False, sTitle))
                 Case 3 ' mkvmerge stream copy
                     ' The ffmpeg tasks pass -y to overwrite, but mkvmerge gets no such switch
@@ -153,7 +153,7 @@ Partial Public Class frmMain
                     sArguments &= " --no-audio"
                     ' mkvmerge numbers the tracks of a file from 0 in their order, as StreamIndex does.
                     sArguments &= " --video-tracks " & StreamInfo.StreamIndex.ToString
-                    sArguments &= " """ & SelectedJob.SourceFile.q & """"
+                    sArguments &= " """ & SelectedJob.SourceFile.FullPath & """"
                     SelectedJob.TaskList.Add(New Task("mkvmerge", sArguments, False, sTitle))
             End Select
             frmSimpleProgress.RunTasks(SelectedJob, "dump_video", False)
@@ -213,21 +213,21 @@ Partial Public Class frmMain
                             MKVMergeOpts_Mux(SelectedJob, True)
                         Case Else ' convert src file to mkv
                             sArguments = ""
-                            sArguments &= " -i """ & SelectedJob.SourceFile.q & """"
+                            sArguments &= " -i """ & SelectedJob.SourceFile.FullPath & """"
                             ' Video(0) assumes the source has at least one video stream.
                             sArguments &= " -r " & SelectedJob.SourceFile.Video(0).FrameRate.ToString
-                            ' TargetFile.q is read here, so TargetFile must already point at the
+                            ' TargetFile.FullPath is read here, so TargetFile must already point at the
                             ' chosen file.
-                            sArguments &= FFmpegEncoder.FormatOptionFromFilename(SelectedJob.TargetFile.q)
-                            sArguments &= " -acodec copy -vcodec copy -y """ & SelectedJob.TargetFile.q & """"
+                            sArguments &= FFmpegEncoder.FormatOptionFromFilename(SelectedJob.TargetFile.FullPath)
+                            sArguments &= " -acodec copy -vcodec copy -y """ & SelectedJob.TargetFile.FullPath & """"
                             SelectedJob.TaskList.Add(New Task("ffmpeg", sArguments, False, sTitle))
                     End Select
                 Case Else ' everything else
                     sArguments = ""
-                    sArguments &= " -i """ & SelectedJob.SourceFile.q & """"
+                    sArguments &= " -i """ & SelectedJob.SourceFile.FullPath & """"
                     sArguments &= " -r " & SelectedJob.SourceFile.Video(0).FrameRate.ToString
-                    sArguments &= FFmpegEncoder.FormatOptionFromFilename(SelectedJob.TargetFile.q)
-                    sArguments &= " -acodec copy -vcodec copy -y """ & SelectedJob.TargetFile.q & """"
+                    sArguments &= FFmpegEncoder.FormatOptionFromFilename(SelectedJob.TargetFile.FullPath)
+                    sArguments &= " -acodec copy -vcodec copy -y """ & SelectedJob.TargetFile.FullPath & """"
                     SelectedJob.TaskList.Add(New Task("ffmpeg", sArguments, False, sTitle))
             End Select
 
@@ -247,11 +247,11 @@ Partial Public Class frmMain
     Private Sub miPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miPlay.Click
         If MPUI.IsAvailable Then
             Me.Cursor = Cursors.WaitCursor
-            MPUI.Play(SelectedJob.SourceFile.q)
+            MPUI.Play(SelectedJob.SourceFile.FullPath)
             Me.Cursor = Cursors.Default
         Else
             Me.Cursor = Cursors.WaitCursor
-            MPlay.PlaySingleFileDetached(SelectedJob.SourceFile.q)
+            MPlay.PlaySingleFileDetached(SelectedJob.SourceFile.FullPath)
             Me.Cursor = Cursors.Default
         End If
     End Sub

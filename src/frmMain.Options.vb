@@ -196,7 +196,7 @@ Partial Public Class frmMain
 
         Dim Output As String = ""
 
-        Dim inFile As String = " """ & j.InputFile.q & """"
+        Dim inFile As String = " """ & j.InputFile.FullPath & """"
 
         Output &= """" & modMain.Avs2YuvEnc.ExePath & """ "
         Output &= inFile
@@ -211,7 +211,7 @@ Partial Public Class frmMain
 
         Dim Output As String = ""
 
-        Dim inFile As String = " """ & j.InputFile.q & """"
+        Dim inFile As String = " """ & j.InputFile.FullPath & """"
 
         Output &= """" & WaviEnc.ExePath & """"
         Output &= inFile
@@ -234,8 +234,8 @@ Partial Public Class frmMain
 
         Dim Options As String = ""
 
-        Dim inFile As String = " """ & j.InputFile.q & """"
-        Dim outFile As String = " """ & j.TargetFile.q & """"
+        Dim inFile As String = " """ & j.InputFile.FullPath & """"
+        Dim outFile As String = " """ & j.TargetFile.FullPath & """"
 
         ' The first of two passes writes its output to the Windows null device, so no target file
         ' is created.
@@ -247,7 +247,7 @@ Partial Public Class frmMain
         Options &= FFmpegOptions_Source(j)
         Options &= " -i" & inFile
         ' A separate audio file is input 1, which FFmpegOptions_Audio maps.
-        If j.SelectedAudioFile IsNot Nothing Then Options &= " -i """ & j.SelectedAudioFile.q & """"
+        If j.SelectedAudioFile IsNot Nothing Then Options &= " -i """ & j.SelectedAudioFile.FullPath & """"
         Options &= FFmpegOptions_Format(j)
         Options &= " -copyinkf"
         Options &= FFmpegOptions_Video(j, PassNumber)
@@ -466,9 +466,9 @@ Partial Public Class frmMain
 
         Dim s As String = ""
 
-        Dim inFile As String = """" & j.InputFile.q & """"
+        Dim inFile As String = """" & j.InputFile.FullPath & """"
         ' A separate audio file takes the place of the source's own audio.
-        If j.SelectedAudioFile IsNot Nothing Then inFile = """" & j.SelectedAudioFile.q & """"
+        If j.SelectedAudioFile IsNot Nothing Then inFile = """" & j.SelectedAudioFile.FullPath & """"
 
         s &= """" & modMain.FFmpegEncoder.ExePath & """"
         s &= FFmpegOptions_Source(j)
@@ -502,7 +502,7 @@ Partial Public Class frmMain
     Function FFmpegOptions_DumpAudioStream_to_Pipe(ByRef j As Job, streamIndex As Integer, ByVal rawPCM As Boolean) As String
 
         Dim s As String = ""
-        Dim inFile As String = """" & j.SourceFile.q & """"
+        Dim inFile As String = """" & j.SourceFile.FullPath & """"
 
         s &= """" & modMain.FFmpegEncoder.ExePath & """"
         s &= " -i " & inFile

@@ -54,21 +54,21 @@ Partial Public Class frmMain
         If j.SourceFile.Extension = ".avs" Then
             src_extinfo &= PadHeader("Source file [AVS]") & vbCrLf & vbCrLf
             If AvsScriptHasErrors(j.SourceFile) Then src_extinfo &= "WARNING: Script has errors!" & vbCrLf & vbCrLf
-            If My.Computer.FileSystem.FileExists(j.SourceFile.q) Then src_extinfo &= My.Computer.FileSystem.ReadAllText(j.SourceFile.q) & vbCrLf & vbCrLf
-            If My.Computer.FileSystem.FileExists(Path.ChangeExtension(j.SourceFile.q, ".avsi")) Then
+            If My.Computer.FileSystem.FileExists(j.SourceFile.FullPath) Then src_extinfo &= My.Computer.FileSystem.ReadAllText(j.SourceFile.FullPath) & vbCrLf & vbCrLf
+            If My.Computer.FileSystem.FileExists(Path.ChangeExtension(j.SourceFile.FullPath, ".avsi")) Then
                 src_extinfo &= vbCrLf & vbCrLf
                 src_extinfo &= PadHeader("Source file [AVSI]") & vbCrLf & vbCrLf
-                src_extinfo &= My.Computer.FileSystem.ReadAllText(Path.ChangeExtension(j.SourceFile.q, ".avsi")) & vbCrLf & vbCrLf
+                src_extinfo &= My.Computer.FileSystem.ReadAllText(Path.ChangeExtension(j.SourceFile.FullPath, ".avsi")) & vbCrLf & vbCrLf
             End If
         End If
         If j.UseAVS Then
-            If My.Computer.FileSystem.FileExists(j.InputFile.q) Then
+            If My.Computer.FileSystem.FileExists(j.InputFile.FullPath) Then
                 src_extinfo &= PadHeader("Avisynth script [AVS]") & vbCrLf & vbCrLf
-                src_extinfo &= My.Computer.FileSystem.ReadAllText(j.InputFile.q) & vbCrLf & vbCrLf
+                src_extinfo &= My.Computer.FileSystem.ReadAllText(j.InputFile.FullPath) & vbCrLf & vbCrLf
             End If
-            If My.Computer.FileSystem.FileExists(Path.ChangeExtension(j.InputFile.q, ".avsi")) Then
+            If My.Computer.FileSystem.FileExists(Path.ChangeExtension(j.InputFile.FullPath, ".avsi")) Then
                 src_extinfo &= PadHeader("Avisynth script [AVSI]") & vbCrLf & vbCrLf
-                src_extinfo &= My.Computer.FileSystem.ReadAllText(Path.ChangeExtension(j.InputFile.q, ".avsi")) & vbCrLf & vbCrLf
+                src_extinfo &= My.Computer.FileSystem.ReadAllText(Path.ChangeExtension(j.InputFile.FullPath, ".avsi")) & vbCrLf & vbCrLf
             End If
         End If
         ' Source.txt is overwritten on each preparation, not appended.
@@ -147,7 +147,7 @@ Partial Public Class frmMain
 
         ' MaxLength starts at -1, so the first clash yields Title_0, then Title_1, and so on, e.g.
         ' movie.mkv exists, so movie_0.mkv is tried.
-        Do While My.Computer.FileSystem.FileExists(j.TargetFile.q)
+        Do While My.Computer.FileSystem.FileExists(j.TargetFile.FullPath)
             MaxLength += 1
             j.TargetFile = New MediaFile(Path.Combine(OutputDirectory, j.SourceFile.Title & "_" & MaxLength.ToString & cont.Extension), False)
         Loop
@@ -196,16 +196,16 @@ Partial Public Class frmMain
         ' Leftover temporary files from an earlier preparation of this job are deleted while their
         ' paths are still known, before the references are cleared below.
         If j.TargetAudioFile IsNot Nothing Then
-            If My.Computer.FileSystem.FileExists(j.TargetAudioFile.q) Then
+            If My.Computer.FileSystem.FileExists(j.TargetAudioFile.FullPath) Then
                 'delete temporary audio file that already exists
-                My.Computer.FileSystem.DeleteFile(j.TargetAudioFile.q)
+                My.Computer.FileSystem.DeleteFile(j.TargetAudioFile.FullPath)
             End If
         End If
 
         If j.TargetVideoFile IsNot Nothing Then
-            If My.Computer.FileSystem.FileExists(j.TargetVideoFile.q) Then
+            If My.Computer.FileSystem.FileExists(j.TargetVideoFile.FullPath) Then
                 'delete temporary video file that already exists
-                My.Computer.FileSystem.DeleteFile(j.TargetVideoFile.q)
+                My.Computer.FileSystem.DeleteFile(j.TargetVideoFile.FullPath)
             End If
         End If
 

@@ -11,7 +11,7 @@ Partial Public Class frmMain
     Public Function FFmpegOptions_DumpAudioStream(ByRef j As Job, ByVal targetFile As String, ByVal streamIndex As Integer, ByVal copyStream As Boolean) As String
         Dim strOptions As String = ""
 
-        Dim strSource As String = " """ & j.SourceFile.q & """"
+        Dim strSource As String = " """ & j.SourceFile.FullPath & """"
         Dim strTarget As String = " """ & targetFile & """"
 
         strOptions &= """" & FFmpegEncoder.ExePath & """"
@@ -53,7 +53,7 @@ Partial Public Class frmMain
     ''' </param>
     Public Function FFmpegOptions_Decode_Video_to_Pipe(ByRef j As Job, ByVal outputType As String, ByVal UseFilters As Boolean) As String
         Dim strOptions As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
         strOptions &= """" & FFmpegEncoder.ExePath & """" & " "
         strOptions &= FFmpegOptions_Source(j)
         strOptions &= " -i" & strSource
@@ -89,7 +89,7 @@ Partial Public Class frmMain
     ''' <param name="j">The encoding Job</param>
     Public Function FFmpegOptions_Decode_Audio_Video_to_Pipe(ByRef j As Job, ByVal allStreams As Boolean) As String
         Dim strOptions As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
         strOptions &= """" & FFmpegEncoder.ExePath & """" & " "
         strOptions &= FFmpegOptions_Source(j)
         strOptions &= " -i" & strSource
@@ -135,15 +135,15 @@ Partial Public Class frmMain
     ''' <param name="TargetFile">The encoding target</param>
     Public Function FFmpegOptions_EncodeAudio(ByRef j As Job, ByRef TargetFile As MediaFile) As String
         Dim strOptions As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
-        Dim strTarget As String = " """ & TargetFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
+        Dim strTarget As String = " """ & TargetFile.FullPath & """"
 
         strOptions &= """" & FFmpegEncoder.ExePath & """"
         strOptions &= FFmpegOptions_Source(j)
         strOptions &= " -i" & strSource
         ' The format option is taken from the job's TargetFile name, not from the TargetFile
         ' argument.
-        strOptions &= FFmpegEncoder.FormatOptionFromFilename(j.TargetFile.q)
+        strOptions &= FFmpegEncoder.FormatOptionFromFilename(j.TargetFile.FullPath)
         strOptions &= FFmpegOptions_Audio(j, -1)
         strOptions &= " -vn -sn"
         strOptions &= " -y"
@@ -159,13 +159,13 @@ Partial Public Class frmMain
     ''' <param name="TargetFile">The encoding target</param>
     Public Function FFmpegOptions_EncodeVideo(ByRef j As Job, ByVal TargetFile As MediaFile, ByVal PassNumber As Integer) As String
         Dim strOptions As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
         If j.SelectedAudioFile IsNot Nothing Then
             ' The separate audio file becomes a second input right after the main one, so it is
             ' input 1.
-            strSource &= " -i """ & j.SelectedAudioFile.q & """"
+            strSource &= " -i """ & j.SelectedAudioFile.FullPath & """"
         End If
-        Dim strTarget As String = " """ & TargetFile.q & """"
+        Dim strTarget As String = " """ & TargetFile.FullPath & """"
 
         strOptions &= """" & FFmpegEncoder.ExePath & """"
         strOptions &= FFmpegOptions_Source(j)
@@ -188,10 +188,10 @@ Partial Public Class frmMain
 
         ' Input order fixes the input numbers used by -map below. The video file is input 0 when
         ' present. The audio file is input 1 after a video file, or input 0 on its own.
-        If j.TargetVideoFile IsNot Nothing Then strSources &= " -i """ & j.TargetVideoFile.q & """"
-        If j.TargetAudioFile IsNot Nothing Then strSources &= " -i """ & j.TargetAudioFile.q & """"
+        If j.TargetVideoFile IsNot Nothing Then strSources &= " -i """ & j.TargetVideoFile.FullPath & """"
+        If j.TargetAudioFile IsNot Nothing Then strSources &= " -i """ & j.TargetAudioFile.FullPath & """"
 
-        Dim strTarget As String = " """ & j.TargetFile.q & """"
+        Dim strTarget As String = " """ & j.TargetFile.FullPath & """"
 
         strOptions &= """" & FFmpegEncoder.ExePath & """"
         strOptions &= strSources
@@ -225,11 +225,11 @@ Partial Public Class frmMain
         Dim strOptions As String = ""
         Dim strSource As String = ""
         If j.SelectedAudioFile IsNot Nothing Then
-            strSource &= " -i """ & j.SelectedAudioFile.q & """"
+            strSource &= " -i """ & j.SelectedAudioFile.FullPath & """"
         Else
-            strSource &= " -i """ & j.SourceFile.q & """"
+            strSource &= " -i """ & j.SourceFile.FullPath & """"
         End If
-        Dim strTarget As String = " """ & TargetFile.q & """"
+        Dim strTarget As String = " """ & TargetFile.FullPath & """"
 
         strOptions &= """" & FFmpegEncoder.ExePath & """"
         strOptions &= FFmpegOptions_Source(j)
@@ -263,12 +263,12 @@ Partial Public Class frmMain
     ''' <param name="PassNumber">Number of pass that is encoded</param>
     Public Function MEncOptions(ByRef j As Job, ByVal TargetFile As File, ByVal PassNumber As Integer) As String
         Dim strOptions As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
         Dim strTarget As String = ""
         If TargetFile Is Nothing Then
-            strTarget = " """ & j.TargetFile.q & """"
+            strTarget = " """ & j.TargetFile.FullPath & """"
         Else
-            strTarget = " """ & TargetFile.q & """"
+            strTarget = " """ & TargetFile.FullPath & """"
         End If
 
         ' Pass 1 of a two-pass run goes to the Windows null device. When audio and video use the
@@ -410,7 +410,7 @@ Partial Public Class frmMain
         If IsTwoPass() Then
             ' The log name is the job target plus ".log", e.g. "movie.avi" gives "movie.avi.log".
             ' Both passes build the same name, so pass 2 reads the log that pass 1 wrote.
-            Dim passLogFile As String = j.TargetFile.q & ".log"
+            Dim passLogFile As String = j.TargetFile.FullPath & ".log"
             j.PassLogFiles.Add(passLogFile)
             strOptions &= " -passlogfile """ & passLogFile & """"
         End If
@@ -508,8 +508,8 @@ Partial Public Class frmMain
     Public Function FF2TheoraOptions(ByRef j As Job, ByVal PassNumber As Integer) As String
         Dim strOptions As String = ""
         Dim avisynthUsed As Boolean = j.UseAVS Or j.IsAVS
-        Dim strSource As String = " """ & j.SourceFile.q & """"
-        Dim strTarget As String = " """ & j.TargetFile.q & """"
+        Dim strSource As String = " """ & j.SourceFile.FullPath & """"
+        Dim strTarget As String = " """ & j.TargetFile.FullPath & """"
 
         ' Avisynth scripts are decoded by ffmpeg and piped in. ffmpeg2theora then reads "-"
         ' (stdin) instead of the source path.
@@ -602,8 +602,8 @@ Partial Public Class frmMain
     ''' <param name="TargetFile">The encoding target</param>
     Public Function FF2TheoraOptions_EncodeVideo(ByRef j As Job, ByVal TargetFile As MediaFile, ByVal PassNumber As Integer) As String
         Dim strOptions As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
-        Dim strTarget As String = " """ & TargetFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
+        Dim strTarget As String = " """ & TargetFile.FullPath & """"
         Dim needPipe As Boolean = False
 
         ' Avisynth input is decoded to an AVI pipe by ffmpeg without ffmpeg filters. The video
@@ -635,8 +635,8 @@ Partial Public Class frmMain
     ''' <param name="TargetFile">The encoding target</param>
     Public Function FF2TheoraOptions_EncodeAudio(ByRef j As Job, ByVal TargetFile As MediaFile) As String
         Dim strOptions As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
-        Dim strTarget As String = " """ & TargetFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
+        Dim strTarget As String = " """ & TargetFile.FullPath & """"
         Dim needPipe As Boolean = False
 
         needPipe = j.IsAVS Or j.UseAVS
@@ -668,8 +668,8 @@ Partial Public Class frmMain
     ''' <param name="TargetFile">The encoding target</param>
     Public Function X264Options(ByRef j As Job, ByRef TargetFile As MediaFile, ByVal PassNumber As Integer) As String
         Dim strOptions As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
-        Dim strTarget As String = " """ & TargetFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
+        Dim strTarget As String = " """ & TargetFile.FullPath & """"
         Dim needPipe As Boolean = True
 
         If needPipe Then
@@ -719,8 +719,8 @@ Partial Public Class frmMain
     ''' <param name="TargetFile">The encoding target</param>
     Public Function VPXEncOptions(ByRef j As Job, ByRef TargetFile As MediaFile, ByVal PassNumber As Integer) As String
         Dim strOptions As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
-        Dim strTarget As String = " """ & TargetFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
+        Dim strTarget As String = " """ & TargetFile.FullPath & """"
         Dim needPipe As Boolean = True
 
         If needPipe Then
@@ -748,8 +748,8 @@ Partial Public Class frmMain
     ''' <param name="j">The encoding Job</param>
     Public Function getXvidEncRawOptions(ByRef j As Job, ByVal PassNumber As Integer) As String
         Dim strOptions As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
-        Dim strTarget As String = " """ & j.TargetFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
+        Dim strTarget As String = " """ & j.TargetFile.FullPath & """"
 
         strOptions &= """" & XvidEnc.ExePath & """"
         strOptions &= frmLibxvid.XvidEncRawOptions(j, PassNumber)
@@ -768,8 +768,8 @@ Partial Public Class frmMain
     ''' <param name="TargetFile">The encoding target</param>
     Public Function AVS2AVIOptions(ByRef j As Job, ByVal TargetFile As MediaFile) As String
         Dim strOptions As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
-        Dim strTarget As String = " """ & TargetFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
+        Dim strTarget As String = " """ & TargetFile.FullPath & """"
 
         strOptions &= """" & Avs2AviEnc.ExePath & """"
         strOptions &= strSource
@@ -786,8 +786,8 @@ Partial Public Class frmMain
     Public Sub LAME_AddTasks(ByRef j As Job, ByVal TargetFile As MediaFile)
         Dim strOptions As String = ""
         Dim decoderName As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
-        Dim strTarget As String = " """ & TargetFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
+        Dim strTarget As String = " """ & TargetFile.FullPath & """"
 
         ' Avisynth scripts are decoded with wavi unless NeroSink is used. The task is named after
         ' the decoder that feeds the pipe.
@@ -817,7 +817,7 @@ Partial Public Class frmMain
     Public Sub LAME_DumpAudio(ByVal j As Job, ByVal targetFile As String, ByVal streamIndex As Integer)
         Dim strOptions As String = ""
 
-        Dim strSource As String = " """ & j.SourceFile.q & """"
+        Dim strSource As String = " """ & j.SourceFile.FullPath & """"
         Dim strTarget As String = " """ & targetFile & """"
 
         strOptions &= FFmpegOptions_DumpAudioStream_to_Pipe(j, streamIndex, False)
@@ -835,8 +835,8 @@ Partial Public Class frmMain
     Public Sub FAAC_AddTasks(ByRef j As Job, ByVal TargetFile As MediaFile)
         Dim strOptions As String = ""
         Dim decoderName As String = ""
-        Dim strSource As String = " """ & j.InputFile.q & """"
-        Dim strTarget As String = " """ & TargetFile.q & """"
+        Dim strSource As String = " """ & j.InputFile.FullPath & """"
+        Dim strTarget As String = " """ & TargetFile.FullPath & """"
 
         If j.InputFile.Extension = ".avs" And Not frmAF.IsNeroSinkUsed(j) Then
             strOptions &= Wavi_Decode_Audio_to_Pipe(j, False)

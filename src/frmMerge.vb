@@ -56,7 +56,7 @@ Public Class frmMerge
             ' Rebuilds the rows from the shared JobList, and each file goes through the same
             ' checks as a manual add.
             For Each J As Job In JobList
-                addFile(J.SourceFile.q)
+                addFile(J.SourceFile.FullPath)
             Next
         End If
 
@@ -349,7 +349,7 @@ Public Class frmMerge
                         ' The list order is the join order, which is why the move buttons matter.
                         For Each LI In lvFiles.Items
                             FileJob = LI.Tag
-                            Cmd &= " """ & FileJob.SourceFile.q & """"
+                            Cmd &= " """ & FileJob.SourceFile.FullPath & """"
                         Next
 
                         Cmd &= MEnc.GetFormatOption(dlgSaveFile.FileName)
@@ -363,7 +363,7 @@ Public Class frmMerge
 
                         For Each LI In lvFiles.Items
                             FileJob = LI.Tag
-                            Cmd &= " """ & FileJob.SourceFile.q & """"
+                            Cmd &= " """ & FileJob.SourceFile.FullPath & """"
                         Next
 
                         ' Other containers take two steps. First mencoder joins everything into an

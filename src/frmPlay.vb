@@ -121,7 +121,7 @@ Public Class frmPlay
         GUI_Init_Mute()
         GUI_Init_Pause()
         modMain.MPlay.StartMPlayer(DisplayWindow.Handle.ToString, m_ExtraOptions)
-        modMain.MPlay.PlayFile(FileToPlay.q)
+        modMain.MPlay.PlayFile(FileToPlay.FullPath)
         tmrPlayPos.Start()
     End Sub
 

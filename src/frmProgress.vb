@@ -67,7 +67,7 @@ Public Class frmProgress
         j.EncodingProgress = 0
         frmMain.PrepareJob(j)
         ' The output of a watched job is not taken as a new source, even in a watch folder.
-        If j.TargetFile IsNot Nothing Then WatchedFiles.Add(j.TargetFile.q)
+        If j.TargetFile IsNot Nothing Then WatchedFiles.Add(j.TargetFile.FullPath)
         If j.DoNotTranscode OrElse j.TaskList.Count = 0 Then
             j.JobStatus = "error"
             NextJob()

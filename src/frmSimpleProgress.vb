@@ -101,8 +101,8 @@ Public Class frmSimpleProgress
 
     Private Sub Finish()
         Running = False
-        If RunMode = "join" AndAlso RunJob.TargetFile IsNot Nothing AndAlso My.Computer.FileSystem.FileExists(RunJob.TargetFile.q & ".temp") Then
-            My.Computer.FileSystem.DeleteFile(RunJob.TargetFile.q & ".temp")
+        If RunMode = "join" AndAlso RunJob.TargetFile IsNot Nothing AndAlso My.Computer.FileSystem.FileExists(RunJob.TargetFile.FullPath & ".temp") Then
+            My.Computer.FileSystem.DeleteFile(RunJob.TargetFile.FullPath & ".temp")
         End If
         cmdCancel.Text = "Close"
         If Cancelled Then
@@ -112,7 +112,7 @@ Public Class frmSimpleProgress
         Else
             pbProgress.Value = 100
             lblTask.Text = "Done"
-            If RunJob.TargetFile IsNot Nothing Then lblTask.Text &= ": " & RunJob.TargetFile.q
+            If RunJob.TargetFile IsNot Nothing Then lblTask.Text &= ": " & RunJob.TargetFile.FullPath
             If CloseWhenDone Then Me.Close()
         End If
     End Sub

@@ -41,7 +41,7 @@ Public Class frmTheora
         End If
         s &= " -g " & numKeyInt.Value.ToString
         If TwoPass Then
-            Dim LogFN As String = j.TargetFile.q & ".log"
+            Dim LogFN As String = j.TargetFile.FullPath & ".log"
             j.PassLogFiles.Add(LogFN & "-0.log")
             s &= " -pass " & PassNumber.ToString & " -passlogfile """ & LogFN & """"
         End If
@@ -60,7 +60,7 @@ Public Class frmTheora
         s &= " --keyint " & numKeyInt.Value.ToString
         s &= " --speedlevel " & numSpeedLevel.Value.ToString
         If TwoPass Then
-            Dim LogFN As String = j.TargetFile.q & ".log"
+            Dim LogFN As String = j.TargetFile.FullPath & ".log"
             j.PassLogFiles.Add(LogFN)
             s &= If(PassNumber = 1, " --first-pass """, " --second-pass """) & LogFN & """"
         End If

@@ -38,7 +38,7 @@ Public Class frmVP8
         s &= " -cpu-used " & numCpuUsed.Value.ToString
         s &= " -g " & numKeyInt.Value.ToString
         If TwoPass Then
-            Dim LogFN As String = j.TargetFile.q & ".log"
+            Dim LogFN As String = j.TargetFile.FullPath & ".log"
             j.PassLogFiles.Add(LogFN & "-0.log")
             s &= " -pass " & PassNumber.ToString & " -passlogfile """ & LogFN & """"
         End If

@@ -109,7 +109,7 @@ Public Module modClasses
                 Dim ExpectedAudioSize As Long = 0
 				' The audio size counts only when the target audio file already exists on disk.
 				' Otherwise all of the target size goes to video.
-				If Not AssignedJob.TargetAudioFile Is Nothing AndAlso My.Computer.FileSystem.FileExists(AssignedJob.TargetAudioFile.q) Then
+				If Not AssignedJob.TargetAudioFile Is Nothing AndAlso My.Computer.FileSystem.FileExists(AssignedJob.TargetAudioFile.FullPath) Then
 					ExpectedAudioSize = AssignedJob.TargetAudioFile.FileSize
 				End If
 				Dim ExpectedRequiredStorage As Long = 0

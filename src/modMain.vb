@@ -371,7 +371,7 @@ Public Module modMain
         With sourceFile
 
             'Define Avisynth-specific variables for use in scripts
-            script.AppendLine("sourceFile = """ & .q & """")
+            script.AppendLine("sourceFile = """ & .FullPath & """")
             script.AppendLine("sourceExt = """ & .Extension.Replace(".", "") & """")
             If .Video.Count > 0 Then
                 script.AppendLine("sourceFPS = " & .Video(0).FrameRate.ToString)

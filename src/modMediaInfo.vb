@@ -7,7 +7,7 @@ Imports System.ComponentModel
 Public Module modMediaInfo
 
     Public Class File
-        Public q As String
+        Public FullPath As String
         Public Name As String
         Public ParentFolder As String
         Public Title As String
@@ -17,7 +17,7 @@ Public Module modMediaInfo
             ' With an empty path every field stays Nothing. VB string comparison treats Nothing as
             ' equal to "".
             If SourceFile = "" Then Exit Sub
-            Me.q = SourceFile
+            Me.FullPath = SourceFile
             Me.Name = System.IO.Path.GetFileName(SourceFile)
             Me.Title = System.IO.Path.GetFileNameWithoutExtension(SourceFile)
             ' Lowercased so the ".avs" tests in MediaFile match any casing. "Clip.AVS" gives
@@ -101,7 +101,7 @@ Public Module modMediaInfo
         ''' through the message loop, so without DoEvents the timeout could never fire.
         ''' </summary>
         Public Sub FFmpeg_GetInfo()
-            FFmpegEncoder.getInfo(q, AddressOf EncoderExited_FFmpeg_GetInfo)
+            FFmpegEncoder.getInfo(FullPath, AddressOf EncoderExited_FFmpeg_GetInfo)
             tmrTimeOut.Start()
             Do
                 My.Application.DoEvents()
@@ -110,7 +110,7 @@ Public Module modMediaInfo
             Threading.Thread.Sleep(500)
         End Sub
         Public Sub MPlayer_GetInfo()
-            MPlay.getInfo(q, AddressOf EncoderExited_MPlayer_GetInfo)
+            MPlay.getInfo(FullPath, AddressOf EncoderExited_MPlayer_GetInfo)
             tmrTimeOut.Start()
             Do
                 My.Application.DoEvents()
@@ -496,9 +496,9 @@ Public Module modMediaInfo
             exp = New Regex("no such file or directory") : matches = exp.Matches(OutputText) : If matches.Count > 0 Then Exit Sub
 
             stream = New MediaInfo_Stream_General : u_mediaInfo = stream
-            ' The full path comes from Me.q, because the identify lines parsed here carry no file
+            ' The full path comes from Me.FullPath, because the identify lines parsed here carry no file
             ' name.
-            stream.Properties.Add("Complete name", Me.q)
+            stream.Properties.Add("Complete name", Me.FullPath)
 
 
             ' GENERAL INFO
@@ -900,7 +900,7 @@ Public Module modMediaInfo
         End Sub
 
         Private Sub OpenFileThread()
-            If My.Computer.FileSystem.FileExists(Me.q) Then Me.objMediaInfo.Open(Me.q)
+            If My.Computer.FileSystem.FileExists(Me.FullPath) Then Me.objMediaInfo.Open(Me.FullPath)
         End Sub
 
         ''' <summary>
@@ -937,8 +937,8 @@ Public Module modMediaInfo
         ''' </summary>
         Public ReadOnly Property FileSize() As Long
             Get
-                If My.Computer.FileSystem.FileExists(q) Then
-                    Return My.Computer.FileSystem.GetFileInfo(q).Length()
+                If My.Computer.FileSystem.FileExists(FullPath) Then
+                    Return My.Computer.FileSystem.GetFileInfo(FullPath).Length()
                 Else
                     Return 0
                 End If

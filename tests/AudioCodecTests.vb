@@ -17,7 +17,7 @@ Public Class AudioCodecTests
         Program.Main.select_AudioCodec(codec)
         Dim j As New Job(Program.Clip("acodec.avi", "-f lavfi -i testsrc=duration=3:size=320x240:rate=25 -f lavfi -i sine=duration=3 -ac 2 -shortest"))
         j.TargetFile = New MediaFile(Path.Combine(Path.GetTempPath(), "ffcoder-tests", "acodec-out." & format), False)
-        If IO.File.Exists(j.TargetFile.q) Then IO.File.Delete(j.TargetFile.q)
+        If IO.File.Exists(j.TargetFile.FullPath) Then IO.File.Delete(j.TargetFile.FullPath)
         Return j
     End Function
 
@@ -44,7 +44,7 @@ Public Class AudioCodecTests
         Dim cmd As String = j.TaskList(j.TaskList.Count - 1).Arguments
         Assert.Contains(" --nohist --brief -b 96 --cbr - ", cmd)
         Assert.Equal(0, Run("sh", "-c '" & cmd & "'"))
-        Assert.StartsWith("mp3,96000", Probe(j.TargetFile.q))
+        Assert.StartsWith("mp3,96000", Probe(j.TargetFile.FullPath))
     End Sub
 
     <Fact>
@@ -59,8 +59,8 @@ Public Class AudioCodecTests
         Forms.frmLibavcAudio.numBitrate.Value = 192
         Dim args As String = Program.Main.FFmpegOptions_Audio(j, 1)
         Assert.StartsWith(" -acodec ac3 -b:a 192k", args)
-        Assert.Equal(0, Run("ffmpeg", "-v error -y -i """ & j.SourceFile.q & """ -vn" & args & " """ & j.TargetFile.q & """"))
-        Assert.Equal("ac3,192000", Probe(j.TargetFile.q))
+        Assert.Equal(0, Run("ffmpeg", "-v error -y -i """ & j.SourceFile.FullPath & """ -vn" & args & " """ & j.TargetFile.FullPath & """"))
+        Assert.Equal("ac3,192000", Probe(j.TargetFile.FullPath))
         Assert.Equal(":acodec=ac3:abitrate=192", ":acodec=ac3" & Forms.frmLibavcAudio.MEncoderOptions)
 
         Program.Main.select_AudioCodec("libvorbis")
@@ -74,7 +74,7 @@ Public Class AudioCodecTests
         Dim cmd As String = Program.Main.MusePackOptions(j, j.TargetFile)
         Assert.Contains(" --overwrite --quality 7.0 - ", cmd)
         Assert.Equal(0, Run("sh", "-c '" & cmd & "'"))
-        Assert.StartsWith("musepack", Probe(j.TargetFile.q))
+        Assert.StartsWith("musepack", Probe(j.TargetFile.FullPath))
 
         j = NewJob("ogg", "libvorbis", "oggenc")
         j = New Job(Program.Clip("acodec-mono.avi")) With {.TargetFile = j.TargetFile}
@@ -84,7 +84,7 @@ Public Class AudioCodecTests
         cmd = j.TaskList(j.TaskList.Count - 1).Arguments
         Assert.Contains(" --quiet --bitrate 96 --output ", cmd)
         Assert.Equal(0, Run("sh", "-c '" & cmd.Replace(" 2>nul", "") & "'"))
-        Assert.Equal("vorbis,44100,1,96000", Probe(j.TargetFile.q, "codec_name,sample_rate,channels,bit_rate"))
+        Assert.Equal("vorbis,44100,1,96000", Probe(j.TargetFile.FullPath, "codec_name,sample_rate,channels,bit_rate"))
     End Sub
 
     <Fact>
@@ -170,7 +170,7 @@ Public Class AudioCodecTests
             Program.Main.PrepareJob(j)
             Assert.Equal({"ffmpeg", "shorten"}, j.TaskList.Select(Function(t) t.EncoderName).ToArray())
             Dim wav As String = Path.Combine(j.ProjectFolder, "temp.wav")
-            Assert.EndsWith("shorten.exe"" """ & wav & """ """ & j.TargetFile.q & """", j.TaskList(1).Arguments)
+            Assert.EndsWith("shorten.exe"" """ & wav & """ """ & j.TargetFile.FullPath & """", j.TaskList(1).Arguments)
             Assert.Equal(0, Run("sh", "-c '" & j.TaskList(0).Arguments & "'"))
             Assert.Equal("pcm_s16le", Probe(wav, "codec_name"))
         Finally
@@ -185,8 +185,8 @@ Public Class AudioCodecTests
         Assert.Equal("aac", DirectCast(Program.Main.cmbAudioCodec.SelectedItem, Codec).CodecName)
         Dim args As String = Program.Main.FFmpegOptions_Audio(j, 1)
         Assert.StartsWith(" -acodec aac", args)
-        Assert.Equal(0, Run("ffmpeg", "-v error -y -i """ & j.SourceFile.q & """ -vn" & args & " """ & j.TargetFile.q & ".mp4"""))
-        Assert.StartsWith("aac,", Probe(j.TargetFile.q & ".mp4"))
+        Assert.Equal(0, Run("ffmpeg", "-v error -y -i """ & j.SourceFile.FullPath & """ -vn" & args & " """ & j.TargetFile.FullPath & ".mp4"""))
+        Assert.StartsWith("aac,", Probe(j.TargetFile.FullPath & ".mp4"))
     End Sub
 
     <Fact>
@@ -200,7 +200,7 @@ Public Class AudioCodecTests
             Program.Main.PrepareJob(j)
             Assert.Equal({"flac"}, j.TaskList.Select(Function(t) t.EncoderName).ToArray())
             Assert.Equal(0, Run("sh", "-c '" & j.TaskList(0).Arguments & "'"))
-            Assert.Equal("flac,44100", Probe(j.TargetFile.q, "codec_name,sample_rate"))
+            Assert.Equal("flac,44100", Probe(j.TargetFile.FullPath, "codec_name,sample_rate"))
 
             ' Audio Track > Load Audio File... leaves no stream of the source chosen.
             j = New Job(Program.Clip("acodec.avi"))
@@ -211,7 +211,7 @@ Public Class AudioCodecTests
             For Each t In j.TaskList
                 Assert.Equal(0, Run("sh", "-c '" & t.Arguments & "'"))
             Next
-            Assert.Equal("flac,22050", Probe(j.TargetFile.q, "codec_name,sample_rate"))
+            Assert.Equal("flac,22050", Probe(j.TargetFile.FullPath, "codec_name,sample_rate"))
         Finally
             Program.Main.miEncoderAutomatic.PerformClick()
         End Try

@@ -72,7 +72,7 @@ Public Class MainWindowTests
 
         Raise(main.lvFiles, "OnDragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
         Assert.Equal(1, main.lvFiles.Items.Count)
-        Assert.Equal(Program.Clip("drop.avi"), DirectCast(main.lvFiles.Items(0).Tag, Job).SourceFile.q)
+        Assert.Equal(Program.Clip("drop.avi"), DirectCast(main.lvFiles.Items(0).Tag, Job).SourceFile.FullPath)
         main.lvFiles.Items.Clear()
     End Sub
 
@@ -97,7 +97,7 @@ Public Class MainWindowTests
             p.WaitForExit()
             Assert.Equal(0, p.ExitCode)
         Next
-        Dim pr = Process.Start(New ProcessStartInfo("ffprobe", "-v error -show_entries stream=" & entries & " -of csv=p=0 """ & j.TargetFile.q & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim pr = Process.Start(New ProcessStartInfo("ffprobe", "-v error -show_entries stream=" & entries & " -of csv=p=0 """ & j.TargetFile.FullPath & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim s As String = pr.StandardOutput.ReadToEnd.Trim
         pr.WaitForExit()
         Return s
@@ -127,7 +127,7 @@ Public Class MainWindowTests
         Assert.Equal("22050", EncodeAndProbe(j, "sample_rate").Split(ControlChars.Lf).Last())
 
         Program.Main.SelectEncoder("auto")
-        Assert.Contains("-i """ & j.AudioFiles(0).q & """", Program.Main.FFmpegOptions_Decode_Audio_to_Pipe(j, False))
+        Assert.Contains("-i """ & j.AudioFiles(0).FullPath & """", Program.Main.FFmpegOptions_Decode_Audio_to_Pipe(j, False))
         Assert.Equal("22050", EncodeAndProbe(j, "sample_rate").Split(ControlChars.Lf).Last())
     End Sub
 

@@ -64,7 +64,7 @@ Public Class ProgramWindowsTests
 
         Assert.Equal(1, Program.Main.lvFiles.Items.Count)
         Dim j As Job = DirectCast(Program.Main.lvFiles.Items(0).Tag, Job)
-        Assert.Equal(clip, j.SourceFile.q)
+        Assert.Equal(clip, j.SourceFile.FullPath)
         Assert.Equal("a", j.JobName)
         Assert.Equal(Path.DirectorySeparatorChar & "Season1", j.OutputPathSuffix)
         Assert.Same(Program.Main.lvFiles.Items(0), j.ParentListViewRef)

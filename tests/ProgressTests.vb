@@ -45,8 +45,8 @@ Public Class ProgressTests
         Assert.True(j.Done)
         Assert.Equal("done", j.JobStatus)
         Assert.True(j.TaskList.TrueForAll(Function(t) t.Done AndAlso t.Successful))
-        Assert.True(System.IO.File.Exists(j.TargetFile.q))
-        Assert.True(New FileInfo(j.TargetFile.q).Length > 0)
+        Assert.True(System.IO.File.Exists(j.TargetFile.FullPath))
+        Assert.True(New FileInfo(j.TargetFile.FullPath).Length > 0)
     End Sub
 
     ''' <summary>
@@ -82,7 +82,7 @@ Public Class ProgressTests
         ' The two streams come from two tools, so each goes to its own file and mkvmerge joins them.
         Dim j As Job = RunJobs(Program.Clip("progress.avi"), False, "auto", "mkv", "libx264", "flac")
         Assert.Equal("done", j.JobStatus)
-        Dim p = Process.Start(New ProcessStartInfo("ffprobe", "-v error -show_entries stream=codec_name -of csv=p=0 """ & j.TargetFile.q & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim p = Process.Start(New ProcessStartInfo("ffprobe", "-v error -show_entries stream=codec_name -of csv=p=0 """ & j.TargetFile.FullPath & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Assert.Equal({"flac", "h264"}, p.StandardOutput.ReadToEnd.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).OrderBy(Function(c) c).ToArray())
         p.WaitForExit()
     End Sub

@@ -24,11 +24,11 @@ Public Class VideoCodecDialogsTests
     ''' <summary>Runs the Debian ffmpeg with the video options and returns codec and frame count.</summary>
     Private Shared Function Encode(ByVal j As Job, ByVal ParamArray videoOptions() As String) As String
         For Each args As String In videoOptions
-            Dim p = Process.Start(New ProcessStartInfo("ffmpeg", "-v error -y -i """ & j.SourceFile.q & """ -f avi" & args & " -an """ & j.TargetFile.q & """") With {.UseShellExecute = False, .WorkingDirectory = Path.GetTempPath()})
+            Dim p = Process.Start(New ProcessStartInfo("ffmpeg", "-v error -y -i """ & j.SourceFile.FullPath & """ -f avi" & args & " -an """ & j.TargetFile.FullPath & """") With {.UseShellExecute = False, .WorkingDirectory = Path.GetTempPath()})
             p.WaitForExit()
             Assert.Equal(0, p.ExitCode)
         Next
-        Dim pr = Process.Start(New ProcessStartInfo("ffprobe", "-v error -count_frames -show_entries stream=codec_name,nb_read_frames -of csv=p=0 """ & j.TargetFile.q & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim pr = Process.Start(New ProcessStartInfo("ffprobe", "-v error -count_frames -show_entries stream=codec_name,nb_read_frames -of csv=p=0 """ & j.TargetFile.FullPath & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim s As String = pr.StandardOutput.ReadToEnd.Trim
         pr.WaitForExit()
         Return s
@@ -55,10 +55,10 @@ Public Class VideoCodecDialogsTests
         Dim pass1 As String = Program.Main.FFmpegOptions_Video(j, 1)
         Dim pass2 As String = Program.Main.FFmpegOptions_Video(j, 2)
         Assert.StartsWith(" -vcodec libxvid -b:v 300k -threads ", pass1)
-        Assert.Contains(" -pass 1 -passlogfile """ & j.TargetFile.q & """", pass1)
+        Assert.Contains(" -pass 1 -passlogfile """ & j.TargetFile.FullPath & """", pass1)
         Assert.Contains(" -pass 2 ", pass2)
         Assert.StartsWith("mpeg4,", Encode(j, pass1, pass2))
-        Assert.Contains(j.TargetFile.q & "-0.log", j.PassLogFiles)
+        Assert.Contains(j.TargetFile.FullPath & "-0.log", j.PassLogFiles)
     End Sub
 
     <Fact>
@@ -94,8 +94,8 @@ Public Class VideoCodecDialogsTests
         Assert.StartsWith(":vbitrate=700:vstrict=", Forms.frmLibavcVideo.MEncOptions(Nothing, 1))
         Program.Main.SelectEncoder("mencoder")
         Program.Main.select_VideoCodec("mpeg4")
-        IO.File.WriteAllText(j.TargetFile.q & ".cmd", Program.Main.MEncOptions(j, j.TargetFile, 1))
-        Process.Start(New ProcessStartInfo("cmd", "/c """ & j.TargetFile.q & ".cmd""") With {.UseShellExecute = False}).WaitForExit()
+        IO.File.WriteAllText(j.TargetFile.FullPath & ".cmd", Program.Main.MEncOptions(j, j.TargetFile, 1))
+        Process.Start(New ProcessStartInfo("cmd", "/c """ & j.TargetFile.FullPath & ".cmd""") With {.UseShellExecute = False}).WaitForExit()
         Assert.StartsWith("mpeg4,", Encode(j))
     End Sub
 

@@ -40,9 +40,9 @@ Public Class VideoCodecTests
         Assert.StartsWith(" -vcodec snow -b:v 300k -pred dwt53 -motion_est epzs -pass 1", pass1)
         Assert.Contains(" -pass 2", pass2)
 
-        Dim target As String = j.TargetFile.q
+        Dim target As String = j.TargetFile.FullPath
         For Each args As String In {pass1, pass2}
-            Dim p = Process.Start(New ProcessStartInfo("ffmpeg", "-v error -y -i """ & j.SourceFile.q & """ -f avi" & args & " -an """ & target & """") With {.UseShellExecute = False, .WorkingDirectory = Path.GetTempPath()})
+            Dim p = Process.Start(New ProcessStartInfo("ffmpeg", "-v error -y -i """ & j.SourceFile.FullPath & """ -f avi" & args & " -an """ & target & """") With {.UseShellExecute = False, .WorkingDirectory = Path.GetTempPath()})
             p.WaitForExit()
             Assert.Equal(0, p.ExitCode)
         Next
@@ -101,12 +101,12 @@ Public Class VideoCodecTests
     Public Sub TwoPassOptionsNameThePassAndItsLog()
         Dim j As Job = NewJob("libtheora")
         Forms.frmTheora.cmbVideoMode.SelectedIndex = 2
-        Dim log As String = j.TargetFile.q & ".log"
+        Dim log As String = j.TargetFile.FullPath & ".log"
         Assert.Equal(" -b:v 800k -g 64 -pass 2 -passlogfile """ & log & """", Forms.frmTheora.getFFmpegOptions(j, 2))
         Assert.Equal(" --videobitrate 800 --keyint 64 --speedlevel 1 --first-pass """ & log & """", Forms.frmTheora.getFF2TheoraOptions(j, 1))
         Assert.Equal(" --codec=vp8 --good --cpu-used=0 --end-usage=vbr --target-bitrate=1000 --kf-max-dist=250 --passes=1", Forms.frmLibVpx.VPXEncOptions(j, 1))
         Forms.frmLibVpx.chkTwoPass.Checked = True
-        Assert.EndsWith(" --passes=2 --pass=2 --fpf=""" & j.TargetFile.q & ".fpf""", Forms.frmLibVpx.VPXEncOptions(j, 2))
+        Assert.EndsWith(" --passes=2 --pass=2 --fpf=""" & j.TargetFile.FullPath & ".fpf""", Forms.frmLibVpx.VPXEncOptions(j, 2))
     End Sub
 
     <Fact>
