@@ -534,7 +534,6 @@ Partial Public Class frmMain
     Public Function IsTwoPass() As Boolean
         Dim blnIsPass1 As Boolean = False
 
-        'issue #3067315
         Select Case SelectedVideoCodec
             Case "libx264"
                 blnIsPass1 = frmLibx264.TwoPass
