@@ -244,7 +244,7 @@ Partial Class frmReScale
         Me.AcceptButton = Me.cmdOK
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.CancelButton = Me.cmdOK
-        Me.ClientSize = New System.Drawing.Size(463, 277)
+        Me.ClientSize = New System.Drawing.Size(463, 359)
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.cmdOK)

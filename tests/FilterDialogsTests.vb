@@ -118,7 +118,7 @@ Public Class FilterDialogsTests
     End Sub
 
     <Fact>
-    Public Sub ScalingRoundsUpToSixteenWithinTheMaximumAndShowsTheFrameAspect()
+    Public Sub ScalingRoundsUpToSixteenWithinTheMaximumAndShowsTheFrameAspectAndItsOKButton()
         NewJob()
         Dim frm = Forms.frmReScale
         frm.Show()
@@ -126,6 +126,7 @@ Public Class FilterDialogsTests
         frm.numHeight.Value = 2995
         frm.cmdRoundUpWidth.PerformClick()
         frm.cmdRoundUpHeight.PerformClick()
+        Assert.True(frm.ClientRectangle.Contains(frm.cmdOK.Bounds))
         frm.Hide()
         Assert.Equal(336D, frm.numWidth.Value)
         Assert.Equal(2992D, frm.numHeight.Value)
