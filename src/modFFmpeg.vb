@@ -223,9 +223,8 @@ Public Module modFFmpeg
 
         Public Overrides ReadOnly Property Status_FileSize() As String
             Get
-                ' The size is read in kB and scaled to bytes, so 1024 becomes 1,024,000. This is
-                ' Integer arithmetic, so a value above 2147483 kB throws OverflowException.
-                Return FormatFileSize(CInt(MyBase.Status_FileSize) * 1000)
+                ' The size is read in kB and scaled to bytes, so 1024 becomes 1,024,000.
+                Return FormatFileSize(CLng(MyBase.Status_FileSize) * 1000)
             End Get
         End Property
 
@@ -274,7 +273,7 @@ Public Module modFFmpeg
             ' Output is fixed at 16-bit little-endian PCM, 44100 Hz, stereo. -vn drops video, and
             ' -map picks one stream by its index in the source, so StreamIndex 1 gives "-map 0:1".
             strCommand &= " -f wav -acodec pcm_s16le -ar 44100 -ac 2 -vn -map 0:" & StreamIndex
-            strCommand &= " " & Chr(34) & TargetFile & Chr(34)
+            strCommand &= " -y " & Chr(34) & TargetFile & Chr(34)
             Call Execute(strCommand.Trim, False)
         End Sub
 

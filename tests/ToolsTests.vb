@@ -53,4 +53,20 @@ Public Class ToolsTests
         Assert.StartsWith("MPEG4-AVC, yuv420p", m.Video(0).Description)
     End Sub
 
+    <Fact>
+    Public Sub SaveWAVOverwritesAnExistingTarget()
+        Program.Start()
+        Dim source As String = Program.Clip("tools.avi")
+        Dim target As String = Path.Combine(Path.GetDirectoryName(source), "saved.wav")
+        System.IO.File.WriteAllText(target, "")
+        Dim enc = modMain.FFmpegEncoder
+        enc.SaveWAV(source, target, 1)
+        Dim limit As DateTime = Now.AddSeconds(20)
+        Do While enc.IsRunning AndAlso Now < limit
+            Threading.Thread.Sleep(20)
+        Loop
+        If enc.IsRunning Then enc.KillProcessTree()
+        Assert.True(New FileInfo(target).Length > 44)
+    End Sub
+
 End Class
