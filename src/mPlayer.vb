@@ -316,11 +316,11 @@ Public Module modMPlayer
         End Sub
         Public Sub FrameStepBackward(ByVal Millis As Long)
             Me.Pause()
-            Me.SeekRelative(Math.Abs(Millis))
+            Me.SeekRelative(-1 * Math.Abs(Millis))
         End Sub
         Public Sub FrameStepForward(ByVal Millis As Long)
             Me.Pause()
-            Me.SeekRelative(-1 * Math.Abs(Millis))
+            Me.SeekRelative(Math.Abs(Millis))
         End Sub
         ''' <summary>
         ''' Seek type 0 is relative. Millis become seconds with up to 3 decimals, so 1500 sends

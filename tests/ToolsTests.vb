@@ -69,4 +69,28 @@ Public Class ToolsTests
         Assert.True(New FileInfo(target).Length > 44)
     End Sub
 
+    <Fact>
+    Public Sub FrameStepsSeekTheWayTheyAreNamed()
+        Program.Start()
+        Dim mp = modMain.MPlay
+        mp.StartMPlayer("0", "-vo null -ao null")
+        Try
+            mp.PlayFile(Program.Clip("play.avi", "-f lavfi -i testsrc=duration=30:size=160x120:rate=25"))
+            Dim position = Function(atLeast As Long, below As Long) As Long
+                               Dim limit As DateTime = Now.AddSeconds(10)
+                               Do Until (mp.Status_PositionMillis >= atLeast AndAlso mp.Status_PositionMillis < below) OrElse Now > limit
+                                   Threading.Thread.Sleep(50)
+                               Loop
+                               Return mp.Status_PositionMillis
+                           End Function
+            position(1, Long.MaxValue)
+            mp.FrameStepForward(15000)
+            Assert.InRange(position(15000, Long.MaxValue), 15000, 30000)
+            mp.FrameStepBackward(12000)
+            Assert.InRange(position(0, 12000), 0, 11999)
+        Finally
+            mp.QuitMPlayer()
+        End Try
+    End Sub
+
 End Class
