@@ -12,7 +12,7 @@ Public Class frmSPP
         sTemp &= numQuality.Value.ToString
         sTemp &= ":" & numForceQP.Value.ToString
         If chkUseBFrameQP.Checked Then
-            ' Checking the B-frame box adds 4 to the mode, so Hard Thresholding (index 1) becomes
+            ' Checking the B-frame box adds 4 to the mode, so Soft Thresholding (index 1) becomes
             ' 5.
             sTemp &= ":" & (cmbMode.SelectedIndex + 4).ToString
         Else
